@@ -220,7 +220,7 @@ Public Class Form1
     ''' inside the game folder is filtered as well.
     ''' </summary>
     Public Sub Whitelist()
-        For Each item As ListViewItem In ListView1.Items
+        For Each item As ListViewItem In ListView1.Items.Cast(Of ListViewItem).ToList()
             ' Both Equals and = compare ordinally and case-sensitively here. A difference only in
             ' letter case keeps the row in the list.
             If item.SubItems(1).Text.ToString.Equals(TextBox1.Text + "\ReadMe\") Then
@@ -538,7 +538,7 @@ Public Class Form1
     ''' Same exact-path matching as Whitelist, for the two entries listed below.
     ''' </summary>
     Public Sub WhitelistEpic()
-        For Each item As ListViewItem In ListView1.Items
+        For Each item As ListViewItem In ListView1.Items.Cast(Of ListViewItem).ToList()
             If item.SubItems(1).Text.ToString.Equals(TextBox1.Text + "\.egstore\") Then
                 If item.SubItems(1).Text = TextBox1.Text + "\.egstore\" Then
                     ListView1.Items.Remove(item)
@@ -560,7 +560,7 @@ Public Class Form1
     ''' Same exact-path matching as Whitelist, for the five entries listed below.
     ''' </summary>
     Public Sub WhitelistSteam()
-        For Each item As ListViewItem In ListView1.Items
+        For Each item As ListViewItem In ListView1.Items.Cast(Of ListViewItem).ToList()
             If item.SubItems(1).Text.ToString.Equals(TextBox1.Text + "\_CommonRedist\") Then
                 If item.SubItems(1).Text = TextBox1.Text + "\_CommonRedist\" Then
                     ListView1.Items.Remove(item)
@@ -898,7 +898,7 @@ Resl2:
             result = MessageBox.Show("Are you sure to delete all mods?", "Delete?", MessageBoxButtons.YesNo)
             If result = Windows.Forms.DialogResult.Yes Then
                 Try
-                    For Each item As ListViewItem In ListView1.Items
+                    For Each item As ListViewItem In ListView1.Items.Cast(Of ListViewItem).ToList()
                         ' SubItems(0).BackColor holds the same colour as the item's BackColor, so
                         ' this reads the kind colour set when the row was added. GreenYellow is a
                         ' folder, Orange is a folder named "mods", and LightSkyBlue is a file.
@@ -1521,6 +1521,14 @@ Resl:
 
             ToolStripStatusLabel1.Text = "Status: Ready"
         End If
+    End Sub
+
+    Private Sub CheckMD5HashToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckMD5HashToolStripMenuItem.Click
+        Try
+            MsgBox(ListView1.SelectedItems(0).SubItems(1).Text & vbNewLine & vbNewLine & "MD5 Hash: " & Form2.MD5FileHash(ListView1.SelectedItems(0).SubItems(1).Text))
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Private Sub RefreshListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RefreshListToolStripMenuItem.Click

@@ -144,7 +144,7 @@ Public Class Form3
         Return (Size)
     End Function
     Sub Whitelist()
-        For Each item In ListView1.Items
+        For Each item In ListView1.Items.Cast(Of ListViewItem).ToList()
             For Each itmForm1 In Form1.ListView1.Items
                 ' Subitem 1 holds the full path. A row is dropped when its path text equals,
                 ' character for character, the path text of any row in Form1's list.

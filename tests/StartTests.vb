@@ -1,0 +1,30 @@
+Imports GTA_V_Mod_Remove_Tool.My
+
+Public Class StartTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub FirstStartConfirmsTheFolderFromTheRegistry()
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Rockstar Games\Grand Theft Auto V", "InstallFolder", WindowsForm(Game))
+        Using app As New App("OK", "Yes")
+            Assert.Contains("Is this your GTA 5 Installation directory?" & vbNewLine & WindowsForm(Game), app.Messages)
+            Assert.True(MySettings.Default.AnotherPath)
+            Assert.Equal(WindowsForm(Game), MySettings.Default.AnotherPathText)
+            Assert.False(MySettings.Default.FirstStart)
+            Dim names = app.Read(Function() MyProject.Forms.Form1.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.Text).ToList())
+            Assert.Contains("a.asi", names)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FirstStartRefusesAFolderWithoutTheGame()
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Rockstar Games\Grand Theft Auto V", "InstallFolder", WindowsForm(Game))
+        Using app As New App("OK", "No", Root, "OK", "Cancel")
+            App.WaitFor(Function() app.Ended)
+            Assert.Null(app.Failure)
+            Assert.Contains("Invalid GTA V path!", app.Messages)
+            Assert.True(MySettings.Default.FirstStart)
+            Assert.False(MySettings.Default.AnotherPath)
+        End Using
+    End Sub
+End Class
