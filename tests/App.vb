@@ -19,6 +19,7 @@ Friend NotInheritable Class App
     Private ReadOnly shown As New ManualResetEventSlim
     Private pump As Control
     Private crash As Exception
+    Private unanswered As String
 
     ''' <summary>The text of each message box answered, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
@@ -58,11 +59,44 @@ Friend NotInheritable Class App
         End Get
     End Property
 
+    ''' <summary>The default instances of the three windows, as the program's own code reaches them.</summary>
+    Public ReadOnly Property Main As Form1
+        Get
+            Return Read(Function() MyProject.Forms.Form1)
+        End Get
+    End Property
+
+    Public ReadOnly Property Whitelist As Form2
+        Get
+            Return Read(Function() MyProject.Forms.Form2)
+        End Get
+    End Property
+
+    Public ReadOnly Property GameFiles As Form3
+        Get
+            Return Read(Function() MyProject.Forms.Form3)
+        End Get
+    End Property
+
+    ''' <summary>Each row of the list as "name | path | size | colour".</summary>
+    Public Function Rows(list As ListView) As List(Of String)
+        Return Read(Function() list.Items.Cast(Of ListViewItem).Select(Function(r) $"{r.Text} | {r.SubItems(1).Text} | {If(r.SubItems.Count > 2, r.SubItems(2).Text, "")} | {r.BackColor.Name}").ToList())
+    End Function
+
+    ''' <summary>Puts rows into the list in place of its own.</summary>
+    Public Sub PutRows(list As ListView, ParamArray rows() As ListViewItem)
+        Act(Sub()
+                list.Items.Clear()
+                list.Items.AddRange(rows)
+            End Sub)
+    End Sub
+
     ''' <summary>Runs on the program's thread and gives back what it reads there.</summary>
     Public Function Read(Of T)(value As Func(Of T)) As T
         If Ended Then Throw New InvalidOperationException("The program has ended. Message boxes: " & String.Join(" | ", Messages), crash)
+        If Not pump.InvokeRequired Then Return value()
         Dim result = pump.BeginInvoke(value)
-        If Not result.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The program did not answer. Message boxes: " & String.Join(" | ", Messages))
+        If Not result.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The program did not answer. Message boxes: " & String.Join(" | ", Messages) & "; the last one shown: " & unanswered)
         Return CType(pump.EndInvoke(result), T)
     End Function
 
@@ -89,7 +123,7 @@ Friend NotInheritable Class App
                         list.Items(row).Selected = True
                         list.ContextMenuStrip.Show(list, 5, 5)
                         list.ContextMenuStrip.Close()
-                        Return If(item.Visible, item.Text, Nothing)
+                        Return If(item.Available, item.Text, Nothing)
                     End Function)
     End Function
 
@@ -119,13 +153,15 @@ Friend NotInheritable Class App
     End Sub
 
     Private Sub AnswerDialog(sender As Object, e As EventArgs)
+        IO.File.AppendAllText("/tmp/dbg.log", vbLf & "DBG tick " & Me.GetHashCode() & " " & answers.Count & " " & String.Join(",", Forms.Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & "/" & f.Modal & "/" & f.Visible & "/" & f.InvokeRequired)))
         For Each dialog In Forms.Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired).ToList()
+            Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim answer As String
             SyncLock answers
+                unanswered = If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog)))
                 If answers.Count = 0 Then Return
                 answer = answers.Dequeue()
             End SyncLock
-            Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim tree = dialog.Controls.OfType(Of TreeView).FirstOrDefault()
             If text IsNot Nothing Then
                 Messages.Add(CStr(text.GetValue(dialog)))
@@ -133,6 +169,7 @@ Friend NotInheritable Class App
                 SelectFolder(tree, answer)
                 answer = "OK"
             End If
+            IO.File.AppendAllText("/tmp/dbg.log", vbLf & "DBG click " & answer & " on " & CStr(text?.GetValue(dialog)))
             dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = answer).PerformClick()
         Next
     End Sub

@@ -30,6 +30,32 @@ Public MustInherit Class ProgramTest
         Return path.Replace("/", "\")
     End Function
 
+    ''' <summary>The settings as a first start leaves them, with the stand-in game folder confirmed.</summary>
+    Protected Sub StartedBefore()
+        With MySettings.Default
+            .FirstStart = False
+            .AnotherPath = True
+            .AnotherPathText = WindowsForm(Game)
+            .Save()
+        End With
+    End Sub
+
+    ''' <summary>Writes a file under the root folder and gives back its full path.</summary>
+    Protected Function MakeFile(relative As String, Optional size As Integer = 3) As String
+        Dim full = Path.Combine(Root, relative)
+        Directory.CreateDirectory(Path.GetDirectoryName(full))
+        File.WriteAllBytes(full, Enumerable.Repeat(CByte(65), size).ToArray())
+        Return full
+    End Function
+
+    ''' <summary>A row as the listing makes it on Windows, for an entry of the game folder: a folder's
+    ''' path ends in `\`; the folder "mods" is orange.</summary>
+    Protected Function WindowsRow(name As String, Optional folder As Boolean = False) As ListViewItem
+        Dim row As New ListViewItem({name, WindowsForm(Game) & "\" & name & If(folder, "\", ""), "", Nothing})
+        row.BackColor = If(Not folder, Color.LightSkyBlue, If(name = "mods", Color.Orange, Color.GreenYellow))
+        Return row
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Root, True)
     End Sub
