@@ -1272,6 +1272,8 @@ Resl2:
 
         If ListView1.SelectedItems.Count = 0 Then
 
+            Me.MovefileFolderToWhitelistToolStripMenuItem.Visible = False
+            Me.ToolStripSeparator6.Visible = False
             Me.ShowThisFileFolderInExplorerToolStripMenuItem.Visible = False
             Me.ShowFilePropertiesToolStripMenuItem.Visible = False
             Me.ToolStripSeparator3.Visible = False
@@ -1280,6 +1282,8 @@ Resl2:
             Me.RefreshListToolStripMenuItem1.Visible = True
         Else
 
+            Me.MovefileFolderToWhitelistToolStripMenuItem.Visible = True
+            Me.ToolStripSeparator6.Visible = True
             Me.ShowThisFileFolderInExplorerToolStripMenuItem.Visible = True
             Me.ShowFilePropertiesToolStripMenuItem.Visible = True
             Me.ToolStripSeparator3.Visible = True
@@ -1555,7 +1559,7 @@ Resl:
 
             Try
 
-                For Each x As ListViewItem In ListView1.Items 'counts 0,1,2
+                For Each x As ListViewItem In ListView1.SelectedItems 'counts 0,1,2
 
                     If x.SubItems(0).BackColor = Color.GreenYellow Then
                         ToolStripStatusLabel1.Text = "Status: Moving " & gg & cc1 & gg & "..."
@@ -1566,7 +1570,7 @@ Resl:
                     ElseIf x.SubItems(0).BackColor = Color.LightSkyBlue Then
 
                         ToolStripStatusLabel1.Text = "Status: Moving " & gg & FileNameE & gg & "..."
-                        MoveFileShell(c3, TextBox2.Text & FileNameE, False)
+                        MoveFileShell(c3, TextBox2.Text & cc1 & FileNameE, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
 
@@ -1601,7 +1605,7 @@ Resl:
 
             Try
 
-                For Each x As ListViewItem In ListView1.Items 'counts 0,1,2
+                For Each x As ListViewItem In ListView1.SelectedItems 'counts 0,1,2
 
                     If x.SubItems(0).BackColor = Color.GreenYellow Then
                         ToolStripStatusLabel1.Text = "Status: Moving " & gg & strupper & gg & "..."

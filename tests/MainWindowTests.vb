@@ -76,8 +76,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub DeleteAllAsksFirstAndAgainForTheModsFolder()
-        File.Delete(Path.Combine(Game, "GTA5.exe"))
-        Directory.Delete(Path.Combine(Game, "update"), True)
+        RemoveGameEntries()
         MakeFile("game/mods/update.rpf")
         MakeFile("game/scripts/s.lua")
         MakeFile("game/b.dll")

@@ -50,11 +50,22 @@ Public MustInherit Class ProgramTest
 
     ''' <summary>A row as the listing makes it on Windows, for an entry of the game folder: a folder's
     ''' path ends in `\`; the folder "mods" is orange.</summary>
-    Protected Function WindowsRow(name As String, Optional folder As Boolean = False) As ListViewItem
-        Dim row As New ListViewItem({name, WindowsForm(Game) & "\" & name & If(folder, "\", ""), "", Nothing})
+    Protected Function WindowsRow(name As String, Optional folder As Boolean = False, Optional parent As String = Nothing) As ListViewItem
+        Dim row As New ListViewItem({name, WindowsForm(If(parent, Game)) & "\" & name & If(folder, "\", ""), "", Nothing})
         row.BackColor = If(Not folder, Color.LightSkyBlue, If(name = "mods", Color.Orange, Color.GreenYellow))
         Return row
     End Function
+
+    ''' <summary>Leaves only what a test puts into the game folder.</summary>
+    Protected Sub RemoveGameEntries()
+        File.Delete(Path.Combine(Game, "GTA5.exe"))
+        Directory.Delete(Path.Combine(Game, "update"), True)
+    End Sub
+
+    ''' <summary>Double-clicks the list.</summary>
+    Protected Shared Sub DoubleClick(list As ListView)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Root, True)

@@ -1,0 +1,59 @@
+''' <summary>
+''' Properties and Show in explorer in the three windows, through the stand-ins of the shell, which
+''' write what they were asked into the file that STUBS_LOG names.
+''' </summary>
+Public Class ShellTests
+    Inherits ProgramTest
+
+    Private ReadOnly Log As String = Path.Combine(Root, "stubs.log")
+    Private ReadOnly DefaultWhitelist As String = Path.Combine(Root, "GTA V Mod Remove Tool-Whitelist")
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("STUBS_LOG", Log)
+        MakeFile("GTA V Mod Remove Tool-Whitelist/b.dll")
+        StartedBefore()
+    End Sub
+
+    Private Function Logged(count As Integer) As String()
+        Environment.SetEnvironmentVariable("STUBS_LOG", Nothing)
+        App.WaitFor(Function() File.Exists(Log) AndAlso File.ReadAllLines(Log).Length = count)
+        Return File.ReadAllLines(Log)
+    End Function
+
+    <Fact>
+    Public Sub PropertiesNamesTheItemsFolderAndName()
+        Using app As New App()
+            Dim main = app.Main
+            app.PutRows(main.ListView1, WindowsRow("a.asi"))
+            app.ClickMenu(main.ListView1, 0, main.ShowFilePropertiesToolStripMenuItem)
+            app.Act(Sub() main.ShowWhitelistToolStripMenuItem.PerformClick())
+            Dim whitelist = app.Whitelist
+            app.PutRows(whitelist.ListView2, WindowsRow("b.dll", False, DefaultWhitelist))
+            app.ClickMenu(whitelist.ListView2, 0, whitelist.ShowFilePropertiesToolStripMenuItem)
+            app.Act(Sub() main.FilterListToolStripMenuItem.PerformClick())
+            Dim gameFiles = app.GameFiles
+            app.PutRows(gameFiles.ListView1, WindowsRow("update", True))
+            app.ClickMenu(gameFiles.ListView1, 0, gameFiles.ShowFilePropertiesToolStripMenuItem)
+        End Using
+        Assert.Equal({$"properties stand-in: properties {Game} a.asi", $"properties stand-in: properties {DefaultWhitelist} b.dll", $"properties stand-in: properties {Game}/update "}, Logged(3))
+    End Sub
+
+    <Fact>
+    Public Sub ShowInExplorerSelectsTheItem()
+        Using app As New App()
+            Dim main = app.Main
+            Dim row = app.Read(Function() main.ListView1.FindItemWithText("a.asi").Index)
+            app.Act(Sub()
+                        main.ListView1.Items(row).Selected = True
+                        DoubleClick(main.ListView1)
+                    End Sub)
+            app.Act(Sub() main.ShowWhitelistToolStripMenuItem.PerformClick())
+            Dim whitelist = app.Whitelist
+            app.Act(Sub()
+                        whitelist.ListView2.Items(0).Selected = True
+                        whitelist.ShowThisFileFolderInExplorerToolStripMenuItem.PerformClick()
+                    End Sub)
+        End Using
+        Assert.Equal({$"explorer /e,/select,{Game}/a.asi", $"explorer /e,/select,{DefaultWhitelist}/b.dll"}, Logged(2))
+    End Sub
+End Class
