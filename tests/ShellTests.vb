@@ -53,7 +53,14 @@ Public Class ShellTests
                         whitelist.ListView2.Items(0).Selected = True
                         whitelist.ShowThisFileFolderInExplorerToolStripMenuItem.PerformClick()
                     End Sub)
+            app.Act(Sub() main.FilterListToolStripMenuItem.PerformClick())
+            Dim gameFiles = app.GameFiles
+            app.PutRows(gameFiles.ListView1, New ListViewItem({"GTA5.exe", Path.Combine(Game, "GTA5.exe"), "", Nothing}) With {.BackColor = Color.LightSkyBlue})
+            app.Act(Sub()
+                        gameFiles.ListView1.Items(0).Selected = True
+                        DoubleClick(gameFiles.ListView1)
+                    End Sub)
         End Using
-        Assert.Equal({$"explorer /e,/select,{Game}/a.asi", $"explorer /e,/select,{DefaultWhitelist}/b.dll"}, Logged(2))
+        Assert.Equal({$"explorer /e,/select,{Game}/a.asi", $"explorer /e,/select,{DefaultWhitelist}/b.dll", $"explorer /e,/select,{Game}/GTA5.exe"}, Logged(3))
     End Sub
 End Class

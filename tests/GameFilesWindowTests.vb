@@ -1,0 +1,67 @@
+Imports System.Security.Cryptography
+
+Public Class GameFilesWindowTests
+    Inherits ProgramTest
+
+    Public Sub New()
+        MakeFile("game/update/x.rpf", 2000)
+        MakeFile("game/b.dll")
+        MakeFile("game/c.ini")
+        StartedBefore()
+    End Sub
+
+    ''' <summary>Leaves in the main list only its rows of the mods, then opens the Game files window.</summary>
+    Private Function OpenGameFiles(app As App) As Form3
+        Dim main = app.Main
+        app.Act(Sub()
+                    For Each row In main.ListView1.Items.Cast(Of ListViewItem).Where(Function(r) r.Text = "GTA5.exe" OrElse r.Text.EndsWith("/update")).ToList()
+                        main.ListView1.Items.Remove(row)
+                    Next
+                    main.FilterListToolStripMenuItem.PerformClick()
+                End Sub)
+        Return app.GameFiles
+    End Function
+
+    <Fact>
+    Public Sub ListsTheGameEntriesThatTheMainListLeavesOut()
+        Using app As New App()
+            Dim gameFiles = OpenGameFiles(app)
+            Assert.Equal({$"{Game}/update | {Game}/update\ | 1.96 KB | GreenYellow", $"GTA5.exe | {Game}/GTA5.exe | 4 Bytes | LightSkyBlue"}, app.Rows(gameFiles.ListView1))
+            Assert.Equal("", app.Read(Function() gameFiles.ListView1.Items(1).SubItems(3).Text))
+            Assert.Equal("Filter list ( 2 Files/Folders )", app.Read(Function() gameFiles.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GoesInsideAFolderAndBack()
+        Using app As New App()
+            Dim gameFiles = OpenGameFiles(app)
+            Assert.Equal("Go inside folder >>", app.MenuText(gameFiles.ListView1, 0, gameFiles.GoInsideFolderToolStripMenuItem))
+            app.ClickMenu(gameFiles.ListView1, 0, gameFiles.GoInsideFolderToolStripMenuItem)
+            Assert.Equal({$"update.rpf | {Game}/update/update.rpf | 6 Bytes | LightSkyBlue", $"x.rpf | {Game}/update/x.rpf | 1.95 KB | LightSkyBlue"}, app.Rows(gameFiles.ListView1).OrderBy(Function(r) r))
+            app.Act(Sub() gameFiles.RefreshListToolStripMenuItem.PerformClick())
+            Assert.Equal(2, app.Rows(gameFiles.ListView1).Count)
+            app.Act(Sub()
+                        gameFiles.ListView1.Items(0).Selected = True
+                        DoubleClick(gameFiles.ListView1)
+                    End Sub)
+            Assert.Equal(2, app.Rows(gameFiles.ListView1).Count)
+            Assert.Contains($"x.rpf | {Game}/update/x.rpf | 1.95 KB | LightSkyBlue", app.Rows(gameFiles.ListView1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChecksTheMD5OfTheSelectedOrOfAllFiles()
+        Dim hash = String.Concat(MD5.Create().ComputeHash(File.ReadAllBytes(Path.Combine(Game, "GTA5.exe"))).Select(Function(b) b.ToString("X2")))
+        Using app As New App()
+            Dim gameFiles = OpenGameFiles(app)
+            app.Act(Sub() gameFiles.CheckMD5HashForAllShowedFilesToolStripMenuItem.PerformClick())
+            Assert.Equal({"", hash}, app.Read(Function() gameFiles.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(3).Text).ToArray()))
+
+            app.PutRows(gameFiles.ListView1, WindowsRow("update", True), WindowsRow("GTA5.exe"))
+            Assert.Null(app.MenuText(gameFiles.ListView1, 0, gameFiles.CheckMD5HashToolStripMenuItem))
+            app.ClickMenu(gameFiles.ListView1, 1, gameFiles.CheckMD5HashToolStripMenuItem)
+            Assert.Equal({"", hash}, app.Read(Function() gameFiles.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(3).Text).ToArray()))
+        End Using
+    End Sub
+End Class
