@@ -139,10 +139,10 @@ int SHFileOperationA(SHFILEOPSTRUCTA *op)
 long ShellExecuteEx(SHELLEXECUTEINFO *info)
 {
     const char *log = getenv("STUBS_LOG");
-    FILE *out;
+    FILE *out = log ? fopen(log, "a") : NULL;
     printf("properties stand-in: %s %s %s\n", info->lpVerb, info->lpDirectory, info->lpFile);
     fflush(stdout);
-    if (log && (out = fopen(log, "a"))) {
+    if (out) {
         fprintf(out, "properties stand-in: %s %s %s\n", info->lpVerb, info->lpDirectory, info->lpFile);
         fclose(out);
     }
