@@ -1,7 +1,6 @@
 Imports System.Reflection
 Imports System.Threading
 Imports Forms = System.Windows.Forms
-Imports GTA_V_Mod_Remove_Tool.My
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -77,6 +76,12 @@ Friend NotInheritable Class App
             Return Read(Function() MyProject.Forms.Form3)
         End Get
     End Property
+
+    ''' <summary>Opens the Whitelist window from the main window's menu.</summary>
+    Public Function OpenWhitelist() As Form2
+        Act(Sub() MyProject.Forms.Form1.ShowWhitelistToolStripMenuItem.PerformClick())
+        Return Whitelist
+    End Function
 
     ''' <summary>Each row of the list as "name | path | size | colour".</summary>
     Public Function Rows(list As ListView) As List(Of String)

@@ -1,5 +1,3 @@
-Imports System.Security.Cryptography
-
 Public Class GameFilesWindowTests
     Inherits ProgramTest
 
@@ -52,7 +50,7 @@ Public Class GameFilesWindowTests
 
     <Fact>
     Public Sub ChecksTheMD5OfTheSelectedOrOfAllFiles()
-        Dim hash = String.Concat(MD5.Create().ComputeHash(File.ReadAllBytes(Path.Combine(Game, "GTA5.exe"))).Select(Function(b) b.ToString("X2")))
+        Dim hash = MD5Of(Path.Combine(Game, "GTA5.exe"))
         Using app As New App()
             Dim gameFiles = OpenGameFiles(app)
             app.Act(Sub() gameFiles.CheckMD5HashForAllShowedFilesToolStripMenuItem.PerformClick())

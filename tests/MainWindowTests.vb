@@ -1,6 +1,4 @@
 Imports System.Reflection
-Imports System.Security.Cryptography
-Imports GTA_V_Mod_Remove_Tool.My
 
 Public Class MainWindowTests
     Inherits ProgramTest
@@ -125,7 +123,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub CheckMD5HashShowsTheFilesHash()
         StartedBefore()
-        Dim hash = String.Concat(MD5.Create().ComputeHash(File.ReadAllBytes(Path.Combine(Game, "a.asi"))).Select(Function(b) b.ToString("X2")))
+        Dim hash = MD5Of(Path.Combine(Game, "a.asi"))
         Using app As New App()
             Dim main = app.Main
             app.PutRows(main.ListView1, WindowsRow("update", True), WindowsRow("a.asi"))

@@ -1,9 +1,6 @@
-Imports GTA_V_Mod_Remove_Tool.My
-
 Public Class MoveTests
     Inherits ProgramTest
 
-    Private ReadOnly DefaultWhitelist As String = Path.Combine(Root, "GTA V Mod Remove Tool-Whitelist")
     Private ReadOnly Chosen As String = Path.Combine(Root, "chosen")
 
     Private Sub ChooseWhitelist()
@@ -78,8 +75,7 @@ Public Class MoveTests
         MakeFile("GTA V Mod Remove Tool-Whitelist/a.asi", 5)
         StartedBefore()
         Using app As New App()
-            app.Act(Sub() app.Main.ShowWhitelistToolStripMenuItem.PerformClick())
-            Dim whitelist = app.Whitelist
+            Dim whitelist = app.OpenWhitelist()
             app.PutRows(whitelist.ListView2, WindowsRow("scripts", True, DefaultWhitelist), WindowsRow("a.asi", False, DefaultWhitelist))
             app.Act(Sub() whitelist.Button4.PerformClick())
             Assert.True(File.Exists(Path.Combine(Game, "scripts", "s.lua")))
@@ -95,8 +91,7 @@ Public Class MoveTests
         MakeFile("GTA V Mod Remove Tool-Whitelist/c.ini")
         StartedBefore()
         Using app As New App()
-            app.Act(Sub() app.Main.ShowWhitelistToolStripMenuItem.PerformClick())
-            Dim whitelist = app.Whitelist
+            Dim whitelist = app.OpenWhitelist()
             app.PutRows(whitelist.ListView2, WindowsRow("b.dll", False, DefaultWhitelist), WindowsRow("c.ini", False, DefaultWhitelist))
             Assert.Equal("Move ""b.dll"" to GTA V", app.MenuText(whitelist.ListView2, 0, whitelist.MovefileFolderToWhitelistToolStripMenuItem))
             app.ClickMenu(whitelist.ListView2, 0, whitelist.MovefileFolderToWhitelistToolStripMenuItem)

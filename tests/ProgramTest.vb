@@ -1,5 +1,3 @@
-Imports GTA_V_Mod_Remove_Tool.My
-
 ''' <summary>
 ''' Each test gets a stand-in game folder of its own and the settings of a first start.
 ''' </summary>
@@ -8,6 +6,7 @@ Public MustInherit Class ProgramTest
 
     Protected ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "gmrt-" & Guid.NewGuid().ToString("N"))
     Protected ReadOnly Game As String = Path.Combine(Root, "game")
+    Protected ReadOnly DefaultWhitelist As String = Path.Combine(Root, "GTA V Mod Remove Tool-Whitelist")
 
     Protected Sub New()
         Directory.CreateDirectory(Path.Combine(Game, "update"))
@@ -66,6 +65,11 @@ Public MustInherit Class ProgramTest
     Protected Shared Sub DoubleClick(list As ListView)
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>The file's MD5 in upper-case hex.</summary>
+    Protected Shared Function MD5Of(file As String) As String
+        Return String.Concat(Security.Cryptography.MD5.Create().ComputeHash(IO.File.ReadAllBytes(file)).Select(Function(b) b.ToString("X2")))
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Root, True)

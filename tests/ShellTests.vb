@@ -6,7 +6,6 @@ Public Class ShellTests
     Inherits ProgramTest
 
     Private ReadOnly Log As String = Path.Combine(Root, "stubs.log")
-    Private ReadOnly DefaultWhitelist As String = Path.Combine(Root, "GTA V Mod Remove Tool-Whitelist")
 
     Public Sub New()
         Environment.SetEnvironmentVariable("STUBS_LOG", Log)
@@ -26,8 +25,7 @@ Public Class ShellTests
             Dim main = app.Main
             app.PutRows(main.ListView1, WindowsRow("a.asi"))
             app.ClickMenu(main.ListView1, 0, main.ShowFilePropertiesToolStripMenuItem)
-            app.Act(Sub() main.ShowWhitelistToolStripMenuItem.PerformClick())
-            Dim whitelist = app.Whitelist
+            Dim whitelist = app.OpenWhitelist()
             app.PutRows(whitelist.ListView2, WindowsRow("b.dll", False, DefaultWhitelist))
             app.ClickMenu(whitelist.ListView2, 0, whitelist.ShowFilePropertiesToolStripMenuItem)
             app.Act(Sub() main.FilterListToolStripMenuItem.PerformClick())
@@ -47,8 +45,7 @@ Public Class ShellTests
                         main.ListView1.Items(row).Selected = True
                         DoubleClick(main.ListView1)
                     End Sub)
-            app.Act(Sub() main.ShowWhitelistToolStripMenuItem.PerformClick())
-            Dim whitelist = app.Whitelist
+            Dim whitelist = app.OpenWhitelist()
             app.Act(Sub()
                         whitelist.ListView2.Items(0).Selected = True
                         whitelist.ShowThisFileFolderInExplorerToolStripMenuItem.PerformClick()
@@ -60,7 +57,11 @@ Public Class ShellTests
                         gameFiles.ListView1.Items(0).Selected = True
                         DoubleClick(gameFiles.ListView1)
                     End Sub)
+            app.Act(Sub() main.OpenSettingsPathToolStripMenuItem1.PerformClick())
         End Using
-        Assert.Equal({$"explorer /e,/select,{Game}/a.asi", $"explorer /e,/select,{DefaultWhitelist}/b.dll", $"explorer /e,/select,{Game}/GTA5.exe"}, Logged(3))
+        Dim lines = Logged(4)
+        Assert.Equal({$"explorer /e,/select,{Game}/a.asi", $"explorer /e,/select,{DefaultWhitelist}/b.dll", $"explorer /e,/select,{Game}/GTA5.exe"}, lines.Take(3))
+        ' Show Settings folder: Mono reads the `\` of the settings folder's path as escapes.
+        Assert.Equal("explorer C:Users" & Environment.UserName & "AppDataLocalGTA_V_Mod_Remove_Tool", lines(3))
     End Sub
 End Class

@@ -1,11 +1,10 @@
-Imports GTA_V_Mod_Remove_Tool.My
-
 Public Class StartTests
     Inherits ProgramTest
 
     <Fact>
     Public Sub FirstStartConfirmsTheFolderFromTheRegistry()
         Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Rockstar Games\Grand Theft Auto V", "InstallFolder", WindowsForm(Game))
+        File.SetAttributes(Path.Combine(Game, "a.asi"), FileAttributes.ReadOnly)
         Using app As New App("OK", "Yes")
             Assert.Contains("Is this your GTA 5 Installation directory?" & vbNewLine & WindowsForm(Game), app.Messages)
             Assert.True(MySettings.Default.AnotherPath)
@@ -13,6 +12,8 @@ Public Class StartTests
             Assert.False(MySettings.Default.FirstStart)
             Dim names = app.Read(Function() MyProject.Forms.Form1.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.Text).ToList())
             Assert.Contains("a.asi", names)
+            Assert.Equal(Root & "\GTA V Mod Remove Tool-Whitelist\", app.Read(Function() MyProject.Forms.Form1.ToolStripTextBox2.Text))
+            App.WaitFor(Function() File.GetAttributes(Path.Combine(Game, "a.asi")) = FileAttributes.Normal)
         End Using
     End Sub
 

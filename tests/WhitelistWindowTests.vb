@@ -1,15 +1,6 @@
-Imports System.Security.Cryptography
-Imports GTA_V_Mod_Remove_Tool.My
-
 Public Class WhitelistWindowTests
     Inherits ProgramTest
 
-    Private ReadOnly DefaultWhitelist As String = Path.Combine(Root, "GTA V Mod Remove Tool-Whitelist")
-
-    Private Function OpenWhitelist(app As App) As Form2
-        app.Act(Sub() app.Main.ShowWhitelistToolStripMenuItem.PerformClick())
-        Return app.Whitelist
-    End Function
 
     <Fact>
     Public Sub ListsTheDefaultOrChosenWhitelistFolder()
@@ -18,7 +9,7 @@ Public Class WhitelistWindowTests
         MakeFile("chosen/c.ini")
         StartedBefore()
         Using app As New App()
-            Dim whitelist = OpenWhitelist(app)
+            Dim whitelist = app.OpenWhitelist()
             Assert.Equal({$"{DefaultWhitelist}/scripts | {DefaultWhitelist}/scripts\ | 1.95 KB | GreenYellow", $"b.dll | {DefaultWhitelist}/b.dll | 3 Bytes | LightSkyBlue"}, app.Rows(whitelist.ListView2))
             Assert.Equal("Whitelist ( 2 Files/Folders in Whitelist ) ", app.Read(Function() whitelist.Text))
             Assert.True(app.Read(Function() whitelist.Button4.Enabled AndAlso whitelist.Button5.Enabled))
@@ -42,7 +33,7 @@ Public Class WhitelistWindowTests
         MakeFile("GTA V Mod Remove Tool-Whitelist/b.dll")
         StartedBefore()
         Using app As New App()
-            Dim whitelist = OpenWhitelist(app)
+            Dim whitelist = app.OpenWhitelist()
             app.PutRows(whitelist.ListView2, WindowsRow("scripts", True, DefaultWhitelist), WindowsRow("b.dll", False, DefaultWhitelist))
             app.Act(Sub()
                         whitelist.ListView2.Items(1).Selected = True
@@ -61,7 +52,7 @@ Public Class WhitelistWindowTests
         MakeFile("GTA V Mod Remove Tool-Whitelist/scripts/s.lua")
         StartedBefore()
         Using app As New App()
-            Dim whitelist = OpenWhitelist(app)
+            Dim whitelist = app.OpenWhitelist()
             app.PutRows(whitelist.ListView2, WindowsRow("scripts", True, DefaultWhitelist))
             Assert.Equal("Delete the folder ""scripts""", app.MenuText(whitelist.ListView2, 0, whitelist.DeleteToolStripMenuItem))
             app.Answer("No")
@@ -77,10 +68,10 @@ Public Class WhitelistWindowTests
     <Fact>
     Public Sub CheckMD5HashShowsThePathAndHash()
         Dim file = MakeFile("GTA V Mod Remove Tool-Whitelist/b.dll", 100)
-        Dim hash = String.Concat(MD5.Create().ComputeHash(IO.File.ReadAllBytes(file)).Select(Function(b) b.ToString("X2")))
+        Dim hash = MD5Of(file)
         StartedBefore()
         Using app As New App()
-            Dim whitelist = OpenWhitelist(app)
+            Dim whitelist = app.OpenWhitelist()
             app.Answer("OK")
             app.Act(Sub()
                         whitelist.ListView2.Items(0).Selected = True
@@ -95,7 +86,7 @@ Public Class WhitelistWindowTests
         StartedBefore()
         Directory.CreateDirectory(DefaultWhitelist)
         Using app As New App()
-            Dim whitelist = OpenWhitelist(app)
+            Dim whitelist = app.OpenWhitelist()
             Assert.Empty(app.Rows(whitelist.ListView2))
             MakeFile("GTA V Mod Remove Tool-Whitelist/b.dll")
             app.Act(Sub() whitelist.RefreshListToolStripMenuItem.PerformClick())
