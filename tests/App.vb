@@ -18,7 +18,7 @@ Friend NotInheritable Class App
     Private ReadOnly shown As New ManualResetEventSlim
     Private pump As Control
     Private crash As Exception
-    Private unanswered As String
+    Private lastShown As String
 
     ''' <summary>The text of each message box answered, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
@@ -101,7 +101,7 @@ Friend NotInheritable Class App
         If Ended Then Throw New InvalidOperationException("The program has ended. Message boxes: " & String.Join(" | ", Messages), crash)
         If Not pump.InvokeRequired Then Return value()
         Dim result = pump.BeginInvoke(value)
-        If Not result.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The program did not answer. Message boxes: " & String.Join(" | ", Messages) & "; the last one shown: " & unanswered)
+        If Not result.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("The program did not answer. Message boxes: " & String.Join(" | ", Messages) & "; the last one shown: " & lastShown)
         Return CType(pump.EndInvoke(result), T)
     End Function
 
@@ -158,23 +158,21 @@ Friend NotInheritable Class App
     End Sub
 
     Private Sub AnswerDialog(sender As Object, e As EventArgs)
-        IO.File.AppendAllText("/tmp/dbg.log", vbLf & "DBG tick " & Me.GetHashCode() & " " & answers.Count & " " & String.Join(",", Forms.Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & "/" & f.Modal & "/" & f.Visible & "/" & f.InvokeRequired)))
         For Each dialog In Forms.Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible AndAlso Not f.InvokeRequired).ToList()
             Dim text = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim answer As String
             SyncLock answers
-                unanswered = If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog)))
+                lastShown = If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog)))
                 If answers.Count = 0 Then Return
                 answer = answers.Dequeue()
             End SyncLock
             Dim tree = dialog.Controls.OfType(Of TreeView).FirstOrDefault()
             If text IsNot Nothing Then
-                Messages.Add(CStr(text.GetValue(dialog)))
+                Messages.Add(lastShown)
             ElseIf tree IsNot Nothing AndAlso answer <> "Cancel" Then
                 SelectFolder(tree, answer)
                 answer = "OK"
             End If
-            IO.File.AppendAllText("/tmp/dbg.log", vbLf & "DBG click " & answer & " on " & CStr(text?.GetValue(dialog)))
             dialog.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = answer).PerformClick()
         Next
     End Sub
