@@ -77,15 +77,14 @@ Public Class Form1
     Private Const FnF_MULTIDESTFILES = &H1
     Private Const FnF_FILESONLY = &H80
     ''' <summary>
-    ''' Sends FN_MOVE, the same operation as MoveFileShell, so the source does not stay in its old
-    ''' place.
+    ''' Sends FN_COPY, so the source stays in its old place.
     ''' </summary>
     Public Function CopyFileShell(ByVal SourceFile As String,
                                   ByVal DestPath As String,
                                   ByVal Overwrite As Boolean) As Boolean
         Dim b As Short = 0
         Dim fileop As New SHFILEOPSTRUCT
-        ' Overwrite = True asks the shell to give the moved item a new name when a name clash
+        ' Overwrite = True asks the shell to give the copied item a new name when a name clash
         ' occurs. It does not replace the existing entry.
         If Overwrite Then b = b Or FnF_RENAMEONCOLLISION
         ' A double null inside the source marks a list of several paths. The multi-destination
@@ -95,12 +94,12 @@ Public Class Form1
         ' left alone.
         If SourceFile.Contains("*") Then b = b Or FnF_FILESONLY
         With fileop
-            .wFunc = FN_MOVE
+            .wFunc = FN_COPY
             ' pFrom must end in two null characters because the shell reads it as a null-separated
             ' list. Trailing nulls are trimmed first so that exactly two follow. For example,
             ' "D:\Game\a.asi" is sent as "D:\Game\a.asi" followed by two nulls.
             .pFrom = SourceFile.TrimEnd(vbNullChar) & vbNullChar & vbNullChar
-            .pTo = DestPath
+            .pTo = DestPath & vbNullChar & vbNullChar
             .fFlags = b
         End With
         ' Only a return value of 0 counts as success. Every nonzero error code becomes False.
@@ -127,7 +126,7 @@ Public Class Form1
             ' pFrom must end in two null characters because the shell reads it as a null-separated
             ' list. Trailing nulls are trimmed first so that exactly two follow the last path.
             .pFrom = SourceFile.TrimEnd(vbNullChar) & vbNullChar & vbNullChar
-            .pTo = DestPath
+            .pTo = DestPath & vbNullChar & vbNullChar
             .fFlags = b
         End With
         ' Only a return value of 0 counts as success. Every nonzero error code becomes False.
@@ -143,16 +142,15 @@ Public Class Form1
     ''' form state.
     ''' </summary>
     Public Shared Sub ShowProperties(ByVal path As String)
-        Dim fi As New FileInfo(path)
+        Dim fi As New FileInfo(path.TrimEnd("\"c))
 
         Dim Info As New SHELLEXECUTEINFO
         ' cbSize must hold the structure size before the call. The shell reads it to know which
         ' layout it was given.
         Info.cbSize = Marshal.SizeOf(Info)
         Info.lpVerb = "properties"
-        ' For a folder row the path ends with "\". Name is then empty and DirectoryName is the
-        ' folder itself. For example, "D:\Game\mods\" gives Name "" and DirectoryName
-        ' "D:\Game\mods".
+        ' For a folder row the path ends with "\", which is trimmed first. For example,
+        ' "D:\Game\mods\" gives Name "mods" and DirectoryName "D:\Game".
         Info.lpFile = fi.Name
         Info.lpDirectory = fi.DirectoryName
         Info.nShow = SW_SHOW
@@ -777,9 +775,9 @@ Resl1:
                         GoTo Resl1
                     End If
                 Else
-                    ' Application.Exit returns to this method, so the remaining Load steps below
-                    ' still run.
+                    ' Application.Exit returns to this method, so Load ends here.
                     Application.Exit()
+                    Exit Sub
                 End If
             Else
                 ' A path came from the registry, so the user confirms it or picks another.
@@ -815,6 +813,7 @@ Resl2:
                             End If
                         Else
                             Application.Exit()
+                            Exit Sub
                         End If
                 End Select
 
@@ -873,7 +872,7 @@ Resl2:
         If result = Windows.Forms.DialogResult.Yes Then
             Try
                 'delete the dir and all sub-dir and files in it, set to false if you don't want this
-                IO.Directory.Delete("C:\Users\" & Environment.UserName & "\AppData\Local\GTA_V_Mod_Remove_Tool", True)
+                IO.Directory.Delete(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\GTA_V_Mod_Remove_Tool", True)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
@@ -883,7 +882,7 @@ Resl2:
 
     Private Sub OpenSettingsPathToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles OpenSettingsPathToolStripMenuItem1.Click
         Dim varTempName = System.Environment.UserName
-        System.Diagnostics.Process.Start("explorer", "C:\Users\" & varTempName & "\AppData\Local\GTA_V_Mod_Remove_Tool")
+        System.Diagnostics.Process.Start("explorer", Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\GTA_V_Mod_Remove_Tool")
         Exit Sub
     End Sub
 
@@ -1321,17 +1320,17 @@ Resl2:
                 If x.BackColor = Color.GreenYellow Then
                     ToolStripStatusLabel1.Text = "Status: Moving folder " & gg & ttt & gg & "..."
                     Me.Button2.Enabled = False
-                    MoveFileShell(c3, TextBox2.Text & c1, False)
+                    MoveFileShell(c3, c1, False)
 
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 ElseIf x.SubItems(0).BackColor = Color.Orange Then
                     ToolStripStatusLabel1.Text = "Status: Moving folder " & gg & ttt & gg & "..."
                     Me.Button2.Enabled = False
-                    MoveFileShell(c3, TextBox2.Text & c1, False)
+                    MoveFileShell(c3, c1, False)
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 ElseIf x.BackColor = Color.LightSkyBlue Then
                     ToolStripStatusLabel1.Text = "Status: Moving " & gg & FileNameE & gg & "..."
-                    MoveFileShell(c3, TextBox2.Text & c1, False)
+                    MoveFileShell(c3, c1, False)
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 End If
             Next
@@ -1564,13 +1563,13 @@ Resl:
                     If x.SubItems(0).BackColor = Color.GreenYellow Then
                         ToolStripStatusLabel1.Text = "Status: Moving " & gg & cc1 & gg & "..."
                         Me.Button2.Enabled = False
-                        MoveFileShell(c3, TextBox2.Text & cc1, False)
+                        MoveFileShell(c3, cc1, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
 
                     ElseIf x.SubItems(0).BackColor = Color.LightSkyBlue Then
 
                         ToolStripStatusLabel1.Text = "Status: Moving " & gg & FileNameE & gg & "..."
-                        MoveFileShell(c3, TextBox2.Text & cc1 & FileNameE, False)
+                        MoveFileShell(c3, cc1 & FileNameE, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
 
@@ -1743,6 +1742,7 @@ Resl:
         ' Both streams are closed without reading output or waiting, so this returns while attrib
         ' may still be running.
         sor.Close()
+        myProcess.Dispose()
     End Sub
 
     ''' <summary>
@@ -1772,6 +1772,7 @@ Resl:
         ' Both streams are closed without reading output or waiting, so this returns while attrib
         ' may still be running.
         sor.Close()
+        myProcess.Dispose()
     End Sub
 
     ''' <summary>

@@ -76,7 +76,7 @@ Public Class Form2
             ' are trimmed first, so the list always ends with exactly two, whatever the caller
             ' passed.
             .pFrom = SourceFile.TrimEnd(Chr(0)) & Chr(0) & Chr(0)
-            .pTo = DestPath
+            .pTo = DestPath & Chr(0) & Chr(0)
             .fFlags = Flags
         End With
 
@@ -100,7 +100,7 @@ Public Class Form2
         With x
             .wFunc = FN_MOVE
             .pFrom = SourceFile.TrimEnd(Chr(0)) & Chr(0) & Chr(0)
-            .pTo = DestPath
+            .pTo = DestPath & Chr(0) & Chr(0)
             .fFlags = Flags
         End With
 
@@ -113,7 +113,7 @@ Public Class Form2
 
     'Show properties
     Public Shared Sub ShowProperties(ByVal path As String)
-        Dim fi As FileInfo = New FileInfo(path)
+        Dim fi As FileInfo = New FileInfo(path.TrimEnd("\"c))
         Dim info As New SHELLEXECUTEINFO()
         ' cbSize must equal the marshalled structure size, or the call is rejected.
         info.cbSize = Marshal.SizeOf(info)
@@ -144,9 +144,9 @@ Public Class Form2
     Function MD5FileHash(ByVal sFile As String) As String
         Dim md5 As New MD5CryptoServiceProvider
         ' FileShare.Read still lets other processes read the file while it is hashed.
-        Dim fs As System.IO.FileStream = New System.IO.FileStream(sFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read, 8192)
-        md5.ComputeHash(fs)
-        fs.Close()
+        Using fs As System.IO.FileStream = New System.IO.FileStream(sFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read, 8192)
+            md5.ComputeHash(fs)
+        End Using
         Dim hash() As Byte = md5.Hash
         Dim Result As New StringBuilder
         Dim tmp As String = ""
@@ -463,6 +463,9 @@ Public Class Form2
                 ToolStripProgressBar1.Visible = False
             End If
         Catch ex As Exception
+            ToolStripProgressBar1.Visible = False
+            ToolStripStatusLabel1.Text = "Status: Ready"
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -584,7 +587,7 @@ Public Class Form2
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
         If Me.ListView2.SelectedItems.Count > 0 Then
             Dim path = Me.ListView2.SelectedItems(0).SubItems(1).Text
-            Dim SubString = System.IO.Path.GetFileName(path)
+            Dim SubString = System.IO.Path.GetFileName(path.TrimEnd("\"c))
             If Me.ListView2.SelectedItems(0).BackColor = Color.GreenYellow Then
                 ' The folder prompt shows the full path, while the file prompt shows only the
                 ' name.

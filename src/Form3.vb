@@ -37,7 +37,7 @@ Public Class Form3
         Public hProcess As Integer
     End Structure
     Public Shared Sub ShowProperties(ByVal path As String)
-        Dim file As New FileInfo(path)
+        Dim file As New FileInfo(path.TrimEnd("\"c))
         Dim info As New SHELLEXECUTEINFO
         info = New SHELLEXECUTEINFO
         ' The shell reads cbSize to know the structure layout, so it must be set before the call.
@@ -58,9 +58,9 @@ Public Class Form3
 
         ' FileShare.Read lets other processes keep reading the file while it is hashed. A failure
         ' to open throws to the caller.
-        Dim fs As New FileStream(sFile, FileMode.Open, FileAccess.Read, FileShare.Read, 8192)
-        MD5.ComputeHash(fs)
-        fs.Close()
+        Using fs As New FileStream(sFile, FileMode.Open, FileAccess.Read, FileShare.Read, 8192)
+            MD5.ComputeHash(fs)
+        End Using
 
         arrbytHash = MD5.Hash
 
@@ -203,7 +203,7 @@ Public Class Form3
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         Whitelist()
 
@@ -219,6 +219,8 @@ Public Class Form3
             ListView1.SelectedItems(0).SubItems(3).Text = MD5FileHash(ListView1.SelectedItems(0).SubItems(1).Text)
             ToolStripStatusLabel1.Text = "Status: Ready"
         Catch ex As Exception
+            ToolStripStatusLabel1.Text = "Status: Ready"
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -281,7 +283,7 @@ Public Class Form3
                 ListView1.Items.Add(item1).BackColor = Color.LightSkyBlue
             Next
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         Whitelist()
     End Sub
@@ -312,6 +314,9 @@ Public Class Form3
                 CheckMD5HashToolStripMenuItem.Visible = True
                 GoInsideFolderToolStripMenuItem.Visible = False
             End If
+        Else
+            ' Every item acts on the selected row, so with none the menu does not open.
+            e.Cancel = True
         End If
     End Sub
 
@@ -334,11 +339,11 @@ Public Class Form3
             ListView1.Columns.Add("MD5", 260, HorizontalAlignment.Left)
 
             ' The go-back row is coloured Yellow, so the folder and file branches elsewhere ignore
-            ' it.
+            ' it, and a double-click on it goes to the main folder.
             ListView1.Items.Add(goback).BackColor = Color.Yellow
             ListView1.Items(0).SubItems.Add(backfolder)
 
-            If ListView1.Items(0).SubItems(1).Text.ToString.Equals(backfolder) AndAlso ListView1.Items(0).Text = goback Then
+            If ListView1.Items(0).SubItems(1).Text.ToString.Equals(foundFile.TrimEnd("\"c)) AndAlso ListView1.Items(0).Text = goback Then
                 ListView1.Items.Remove(ListView1.Items(0))
             End If
 
@@ -376,11 +381,13 @@ Public Class Form3
                 Next
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
         ElseIf ListView1.SelectedItems(0).BackColor = Color.LightSkyBlue Then
             Dim foundFile As String = ListView1.SelectedItems(0).SubItems(1).Text
             Process.Start("explorer.exe", "/e,/select," & foundFile)
+        ElseIf ListView1.SelectedItems(0).BackColor = Color.Yellow Then
+            RefreshListToolStripMenuItem.PerformClick()
         End If
     End Sub
 
@@ -423,7 +430,7 @@ Public Class Form3
             ListView1.Items.Add(goback).BackColor = Color.Yellow
             ListView1.Items(0).SubItems.Add(backfolder)
 
-            If ListView1.Items(0).SubItems(1).Text.ToString.Equals(backfolder) AndAlso ListView1.Items(0).Text = goback Then
+            If ListView1.Items(0).SubItems(1).Text.ToString.Equals(foundFile.TrimEnd("\"c)) AndAlso ListView1.Items(0).Text = goback Then
                 ListView1.Items.Remove(ListView1.Items(0))
             End If
 
@@ -459,7 +466,7 @@ Public Class Form3
                 Next
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
         ElseIf ListView1.SelectedItems(0).BackColor = Color.LightSkyBlue Then
             Dim foundFile As String = ListView1.SelectedItems(0).SubItems(1).Text

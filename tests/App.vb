@@ -51,7 +51,7 @@ Friend NotInheritable Class App
         End Get
     End Property
 
-    ''' <summary>What ended the program other than its own exit, if anything did.</summary>
+    ''' <summary>What ended the program other than its own exit, or what a handler of its events threw, if anything did.</summary>
     Public ReadOnly Property Failure As Exception
         Get
             Return crash
@@ -122,13 +122,14 @@ Friend NotInheritable Class App
            End Sub)
     End Sub
 
-    ''' <summary>Opens the context menu on the row and reads the item's label.</summary>
+    ''' <summary>Opens the context menu on the row (on no row for -1) and reads the item's label, if it is shown.</summary>
     Public Function MenuText(list As ListView, row As Integer, item As ToolStripItem) As String
         Return Read(Function()
-                        list.Items(row).Selected = True
+                        If row < 0 Then list.SelectedItems.Clear() Else list.Items(row).Selected = True
                         list.ContextMenuStrip.Show(list, 5, 5)
+                        Dim shown = list.ContextMenuStrip.Visible AndAlso item.Available
                         list.ContextMenuStrip.Close()
-                        Return If(item.Available, item.Text, Nothing)
+                        Return If(shown, item.Text, Nothing)
                     End Function)
     End Function
 
@@ -149,6 +150,7 @@ Friend NotInheritable Class App
         ' Form1's default instance, the one that My.Application shows as its main form.
         AddHandler MyProject.Forms.Form1.Shown, Sub() shown.Set()
         ready.Set()
+        AddHandler Forms.Application.ThreadException, Sub(s, e) crash = e.Exception
         Try
             MyProject.Application.Run(New String() {})
         Catch ex As Exception

@@ -34,17 +34,38 @@ Public Class GameFilesWindowTests
     Public Sub GoesInsideAFolderAndBack()
         Using app As New App()
             Dim gameFiles = OpenGameFiles(app)
+            Dim root = app.Rows(gameFiles.ListView1)
+            Assert.Null(app.MenuText(gameFiles.ListView1, -1, gameFiles.GoInsideFolderToolStripMenuItem))
             Assert.Equal("Go inside folder >>", app.MenuText(gameFiles.ListView1, 0, gameFiles.GoInsideFolderToolStripMenuItem))
             app.ClickMenu(gameFiles.ListView1, 0, gameFiles.GoInsideFolderToolStripMenuItem)
-            Assert.Equal({$"update.rpf | {Game}/update/update.rpf | 6 Bytes | LightSkyBlue", $"x.rpf | {Game}/update/x.rpf | 1.95 KB | LightSkyBlue"}, app.Rows(gameFiles.ListView1).OrderBy(Function(r) r))
-            app.Act(Sub() gameFiles.RefreshListToolStripMenuItem.PerformClick())
-            Assert.Equal(2, app.Rows(gameFiles.ListView1).Count)
+            Dim inside = app.Rows(gameFiles.ListView1)
+            Assert.Equal("<- go back", app.Read(Function() gameFiles.ListView1.Items(0).Text))
+            Assert.Equal({$"update.rpf | {Game}/update/update.rpf | 6 Bytes | LightSkyBlue", $"x.rpf | {Game}/update/x.rpf | 1.95 KB | LightSkyBlue"}, inside.Skip(1).OrderBy(Function(r) r))
             app.Act(Sub()
                         gameFiles.ListView1.Items(0).Selected = True
                         DoubleClick(gameFiles.ListView1)
                     End Sub)
-            Assert.Equal(2, app.Rows(gameFiles.ListView1).Count)
-            Assert.Contains($"x.rpf | {Game}/update/x.rpf | 1.95 KB | LightSkyBlue", app.Rows(gameFiles.ListView1))
+            Assert.Equal(root, app.Rows(gameFiles.ListView1))
+            app.Act(Sub()
+                        gameFiles.ListView1.Items(0).Selected = True
+                        DoubleClick(gameFiles.ListView1)
+                    End Sub)
+            Assert.Equal(inside, app.Rows(gameFiles.ListView1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaysWhenAFolderCannotBeListed()
+        Using app As New App()
+            Dim gameFiles = OpenGameFiles(app)
+            Directory.Delete(Path.Combine(Game, "update"), True)
+            app.Answer("OK")
+            app.ClickMenu(gameFiles.ListView1, 0, gameFiles.GoInsideFolderToolStripMenuItem)
+            Directory.Delete(Game, True)
+            app.Answer("OK")
+            app.Act(Sub() gameFiles.RefreshListToolStripMenuItem.PerformClick())
+            Assert.Equal(2, app.Messages.Count)
+            Assert.All(app.Messages, Sub(m) Assert.Contains(WindowsForm(Game), WindowsForm(m)))
         End Using
     End Sub
 

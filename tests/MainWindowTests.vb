@@ -188,9 +188,8 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub DeleteSettingsDeletesTheSettingsFolderAndCloses()
-        ' The folder that the program names, C:\Users\<user>\AppData\Local\GTA_V_Mod_Remove_Tool, here
-        ' under the working folder.
-        Dim folder = Path.Combine("C:", "Users", Environment.UserName, "AppData", "Local", "GTA_V_Mod_Remove_Tool")
+        ' The folder that the program names, %LOCALAPPDATA%\GTA_V_Mod_Remove_Tool.
+        Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "GTA_V_Mod_Remove_Tool")
         Directory.CreateDirectory(folder)
         StartedBefore()
         Using app As New App()

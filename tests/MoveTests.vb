@@ -3,11 +3,11 @@ Public Class MoveTests
 
     Private ReadOnly Chosen As String = Path.Combine(Root, "chosen")
 
-    Private Sub ChooseWhitelist()
+    ''' <summary>Chooses the whitelist folder through Settings, as a user does in the running program.</summary>
+    Private Sub ChooseWhitelist(app As App)
         Directory.CreateDirectory(Chosen)
-        MySettings.Default.AnotherWhitelist = True
-        MySettings.Default.AnotherWhitelistText = Chosen
-        MySettings.Default.Save()
+        app.Answer("Yes", Chosen)
+        app.Act(Sub() app.Main.ToolStripMenuItem5.PerformClick())
     End Sub
 
     <Fact>
@@ -32,10 +32,15 @@ Public Class MoveTests
     <Fact>
     Public Sub MoveAllGoesToTheChosenWhitelist()
         MakeFile("game/mods/update.rpf")
+        MakeFile("game/b.dll")
         StartedBefore()
-        ChooseWhitelist()
         Using app As New App()
             Dim main = app.Main
+            ' First a move to the default whitelist, in the same session.
+            app.PutRows(main.ListView1, WindowsRow("b.dll"))
+            app.Act(Sub() main.Button2.PerformClick())
+            Assert.True(File.Exists(Path.Combine(DefaultWhitelist, "b.dll")))
+            ChooseWhitelist(app)
             app.PutRows(main.ListView1, WindowsRow("mods", True), WindowsRow("a.asi"))
             app.Act(Sub() main.Button2.PerformClick())
             Assert.True(File.Exists(Path.Combine(Chosen, "mods", "update.rpf")))
@@ -56,10 +61,10 @@ Public Class MoveTests
             app.ClickMenu(main.ListView1, 1, main.MovefileFolderToWhitelistToolStripMenuItem)
             Assert.Equal({"a.asi"}, Directory.GetFileSystemEntries(DefaultWhitelist).Select(AddressOf Path.GetFileName))
             Assert.True(Directory.Exists(Path.Combine(Game, "scripts")))
-        End Using
-        ChooseWhitelist()
-        Using app As New App()
-            Dim main = app.Main
+            Assert.Null(app.MenuText(main.ListView1, -1, main.MovefileFolderToWhitelistToolStripMenuItem))
+
+            ' A whitelist chosen after a move to the default one, in the same session.
+            ChooseWhitelist(app)
             app.PutRows(main.ListView1, WindowsRow("scripts", True), WindowsRow("b.dll"))
             Assert.Equal("Move ""scripts"" to whitelist", app.MenuText(main.ListView1, 0, main.MovefileFolderToWhitelistToolStripMenuItem))
             app.ClickMenu(main.ListView1, 0, main.MovefileFolderToWhitelistToolStripMenuItem)

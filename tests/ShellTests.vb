@@ -23,17 +23,21 @@ Public Class ShellTests
     Public Sub PropertiesNamesTheItemsFolderAndName()
         Using app As New App()
             Dim main = app.Main
-            app.PutRows(main.ListView1, WindowsRow("a.asi"))
+            app.PutRows(main.ListView1, WindowsRow("a.asi"), WindowsRow("scripts", True))
             app.ClickMenu(main.ListView1, 0, main.ShowFilePropertiesToolStripMenuItem)
+            app.ClickMenu(main.ListView1, 1, main.ShowFilePropertiesToolStripMenuItem)
             Dim whitelist = app.OpenWhitelist()
-            app.PutRows(whitelist.ListView2, WindowsRow("b.dll", False, DefaultWhitelist))
+            app.PutRows(whitelist.ListView2, WindowsRow("b.dll", False, DefaultWhitelist), WindowsRow("scripts", True, DefaultWhitelist))
             app.ClickMenu(whitelist.ListView2, 0, whitelist.ShowFilePropertiesToolStripMenuItem)
+            app.ClickMenu(whitelist.ListView2, 1, whitelist.ShowFilePropertiesToolStripMenuItem)
             app.Act(Sub() main.FilterListToolStripMenuItem.PerformClick())
             Dim gameFiles = app.GameFiles
             app.PutRows(gameFiles.ListView1, WindowsRow("update", True))
             app.ClickMenu(gameFiles.ListView1, 0, gameFiles.ShowFilePropertiesToolStripMenuItem)
         End Using
-        Assert.Equal({$"properties stand-in: properties {Game} a.asi", $"properties stand-in: properties {DefaultWhitelist} b.dll", $"properties stand-in: properties {Game}/update "}, Logged(3))
+        Assert.Equal({$"properties stand-in: properties {Game} a.asi", $"properties stand-in: properties {Game} scripts",
+                      $"properties stand-in: properties {DefaultWhitelist} b.dll", $"properties stand-in: properties {DefaultWhitelist} scripts",
+                      $"properties stand-in: properties {Game} update"}, Logged(5))
     End Sub
 
     <Fact>
@@ -61,7 +65,7 @@ Public Class ShellTests
         End Using
         Dim lines = Logged(4)
         Assert.Equal({$"explorer /e,/select,{Game}/a.asi", $"explorer /e,/select,{DefaultWhitelist}/b.dll", $"explorer /e,/select,{Game}/GTA5.exe"}, lines.Take(3))
-        ' Show Settings folder: Mono reads the `\` of the settings folder's path as escapes.
-        Assert.Equal("explorer C:Users" & Environment.UserName & "AppDataLocalGTA_V_Mod_Remove_Tool", lines(3))
+        ' Show Settings folder: Mono reads the `\` of the settings folder's path as an escape.
+        Assert.Equal("explorer " & Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "GTA_V_Mod_Remove_Tool", lines(3))
     End Sub
 End Class

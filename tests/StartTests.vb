@@ -28,4 +28,14 @@ Public Class StartTests
             Assert.False(MySettings.Default.AnotherPath)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub FirstStartWithoutTheRegistryValueEndsWhenNoFolderIsPicked()
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Rockstar Games\Grand Theft Auto V").DeleteValue("InstallFolder", False)
+        Using app As New App("OK", "Cancel")
+            App.WaitFor(Function() app.Ended)
+            Assert.Null(app.Failure)
+            Assert.True(MySettings.Default.FirstStart)
+        End Using
+    End Sub
 End Class
