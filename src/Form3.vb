@@ -402,7 +402,12 @@ Public Class Form3
                     ToolStripStatusLabel1.Text = "Status: Checking MD5 hash for " & Chr(34) & item.Text & Chr(34) & " " & "(! Tool freezes while checking !)"
                     item.SubItems(3).Text = "Checking..."
                     Me.wait(0)
-                    item.SubItems(3).Text = MD5FileHash(item.SubItems(1).Text)
+                    Try
+                        item.SubItems(3).Text = MD5FileHash(item.SubItems(1).Text)
+                    Catch ex As Exception
+                        item.SubItems(3).Text = Nothing
+                        MessageBox.Show(ex.Message)
+                    End Try
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 End If
             End If

@@ -81,6 +81,13 @@ Public Class GameFilesWindowTests
             Assert.Null(app.MenuText(gameFiles.ListView1, 0, gameFiles.CheckMD5HashToolStripMenuItem))
             app.ClickMenu(gameFiles.ListView1, 1, gameFiles.CheckMD5HashToolStripMenuItem)
             Assert.Equal({"", hash}, app.Read(Function() gameFiles.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(3).Text).ToArray()))
+
+            ' A file gone since the listing is named in a message, and the others are still hashed.
+            app.PutRows(gameFiles.ListView1, WindowsRow("gone.asi"), WindowsRow("GTA5.exe"))
+            app.Answer("OK")
+            app.Act(Sub() gameFiles.CheckMD5HashForAllShowedFilesToolStripMenuItem.PerformClick())
+            Assert.Equal({"", hash}, app.Read(Function() gameFiles.ListView1.Items.Cast(Of ListViewItem).Select(Function(r) r.SubItems(3).Text).ToArray()))
+            Assert.Contains("gone.asi", app.Messages.Single())
         End Using
     End Sub
 End Class
