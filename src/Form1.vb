@@ -881,7 +881,6 @@ Resl2:
     End Sub
 
     Private Sub OpenSettingsPathToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles OpenSettingsPathToolStripMenuItem1.Click
-        Dim varTempName = System.Environment.UserName
         System.Diagnostics.Process.Start("explorer", Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\GTA_V_Mod_Remove_Tool")
         Exit Sub
     End Sub
