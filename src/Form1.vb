@@ -65,19 +65,19 @@ Public Class Form1
     End Structure
 
     ''' <summary>
-    ''' These are the shell's operation codes: move 1, copy 2, delete 3, rename 4. The FnF_ values
+    ''' These are the shell's operation codes: move 1, copy 2, delete 3, rename 4. The FOF_ values
     ''' are flags: 1 allows multiple destinations, 8 renames on a clash, and &amp;H80 limits the
     ''' operation to files.
     ''' </summary>
-    Private Const FN_MOVE = &H1
-    Private Const FN_COPY = &H2
-    Private Const FN_DELETE = &H3
-    Private Const FN_RENAME = &H4
-    Private Const FnF_RENAMEONCOLLISION = &H8
-    Private Const FnF_MULTIDESTFILES = &H1
-    Private Const FnF_FILESONLY = &H80
+    Private Const FO_MOVE = &H1
+    Private Const FO_COPY = &H2
+    Private Const FO_DELETE = &H3
+    Private Const FO_RENAME = &H4
+    Private Const FOF_RENAMEONCOLLISION = &H8
+    Private Const FOF_MULTIDESTFILES = &H1
+    Private Const FOF_FILESONLY = &H80
     ''' <summary>
-    ''' Sends FN_COPY, so the source stays in its old place.
+    ''' Sends FO_COPY, so the source stays in its old place.
     ''' </summary>
     Public Function CopyFileShell(ByVal SourceFile As String,
                                   ByVal DestPath As String,
@@ -86,15 +86,15 @@ Public Class Form1
         Dim fileop As New SHFILEOPSTRUCT
         ' Overwrite = True asks the shell to give the copied item a new name when a name clash
         ' occurs. It does not replace the existing entry.
-        If Overwrite Then b = b Or FnF_RENAMEONCOLLISION
+        If Overwrite Then b = b Or FOF_RENAMEONCOLLISION
         ' A double null inside the source marks a list of several paths. The multi-destination
         ' flag then lets pTo hold one target for each source.
-        If SourceFile.Contains(vbNullChar & vbNullChar) Then b = b Or FnF_MULTIDESTFILES
+        If SourceFile.Contains(vbNullChar & vbNullChar) Then b = b Or FOF_MULTIDESTFILES
         ' A wildcard source limits the operation to files, so folders matched by the pattern are
         ' left alone.
-        If SourceFile.Contains("*") Then b = b Or FnF_FILESONLY
+        If SourceFile.Contains("*") Then b = b Or FOF_FILESONLY
         With fileop
-            .wFunc = FN_COPY
+            .wFunc = FO_COPY
             ' pFrom must end in two null characters because the shell reads it as a null-separated
             ' list. Trailing nulls are trimmed first so that exactly two follow. For example,
             ' "D:\Game\a.asi" is sent as "D:\Game\a.asi" followed by two nulls.
@@ -114,15 +114,15 @@ Public Class Form1
         Dim fileop As New SHFILEOPSTRUCT
         ' Overwrite = True asks the shell to give the moved item a new name when a name clash
         ' occurs. It does not replace the existing entry.
-        If Overwrite Then b = b Or FnF_RENAMEONCOLLISION
+        If Overwrite Then b = b Or FOF_RENAMEONCOLLISION
         ' A double null inside the source marks a list of several paths. The multi-destination
         ' flag then lets pTo hold one target for each source.
-        If SourceFile.Contains(vbNullChar & vbNullChar) Then b = b Or FnF_MULTIDESTFILES
+        If SourceFile.Contains(vbNullChar & vbNullChar) Then b = b Or FOF_MULTIDESTFILES
         ' A wildcard source limits the operation to files, so folders matched by the pattern are
         ' left alone.
-        If SourceFile.Contains("*") Then b = b Or FnF_FILESONLY
+        If SourceFile.Contains("*") Then b = b Or FOF_FILESONLY
         With fileop
-            .wFunc = FN_MOVE
+            .wFunc = FO_MOVE
             ' pFrom must end in two null characters because the shell reads it as a null-separated
             ' list. Trailing nulls are trimmed first so that exactly two follow the last path.
             .pFrom = SourceFile.TrimEnd(vbNullChar) & vbNullChar & vbNullChar

@@ -36,13 +36,13 @@ Public Class Form2
 
     Private Declare Function ShellExecuteEx Lib "shell32.dll" (ByRef SEI As SHELLEXECUTEINFO) As Long
 
-    Const FN_MOVE As Integer = 1
-    Const FN_COPY As Integer = 2
-    Const FN_DELETE As Integer = 3
-    Const FN_RENAME As Integer = 4
-    Const FnF_RENAMEONCOLLISION As Integer = &H8
-    Const FnF_MULTIDESTFILES As Integer = &H1
-    Const FnF_FILESONLY As Integer = &H80
+    Const FO_MOVE As Integer = 1
+    Const FO_COPY As Integer = 2
+    Const FO_DELETE As Integer = 3
+    Const FO_RENAME As Integer = 4
+    Const FOF_RENAMEONCOLLISION As Integer = &H8
+    Const FOF_MULTIDESTFILES As Integer = &H1
+    Const FOF_FILESONLY As Integer = &H80
 
     Private Structure SHFILEOPSTRUCT
         Dim hwnd As IntPtr
@@ -64,14 +64,14 @@ Public Class Form2
         Dim x As SHFILEOPSTRUCT
         Dim Flags As Short
 
-        If Overwrite = True Then Flags = Flags Or FnF_RENAMEONCOLLISION
+        If Overwrite = True Then Flags = Flags Or FOF_RENAMEONCOLLISION
         ' An embedded double null means SourceFile already holds several sources.
-        If SourceFile.Contains(Chr(0) & Chr(0)) Then Flags = Flags Or FnF_MULTIDESTFILES
+        If SourceFile.Contains(Chr(0) & Chr(0)) Then Flags = Flags Or FOF_MULTIDESTFILES
         ' With a wildcard in the source, the operation is limited to matching files.
-        If SourceFile.Contains("*") Then Flags = Flags Or FnF_FILESONLY
+        If SourceFile.Contains("*") Then Flags = Flags Or FOF_FILESONLY
 
         With x
-            .wFunc = FN_MOVE
+            .wFunc = FO_MOVE
             ' SHFileOperation reads pFrom as a list ended by two null characters. Trailing nulls
             ' are trimmed first, so the list always ends with exactly two, whatever the caller
             ' passed.
@@ -93,12 +93,12 @@ Public Class Form2
         Dim x As SHFILEOPSTRUCT
         Dim Flags As Short
 
-        If Overwrite = True Then Flags = Flags Or FnF_RENAMEONCOLLISION
-        If SourceFile.Contains(Chr(0) & Chr(0)) Then Flags = Flags Or FnF_MULTIDESTFILES
-        If SourceFile.Contains("*") Then Flags = Flags Or FnF_FILESONLY
+        If Overwrite = True Then Flags = Flags Or FOF_RENAMEONCOLLISION
+        If SourceFile.Contains(Chr(0) & Chr(0)) Then Flags = Flags Or FOF_MULTIDESTFILES
+        If SourceFile.Contains("*") Then Flags = Flags Or FOF_FILESONLY
 
         With x
-            .wFunc = FN_MOVE
+            .wFunc = FO_MOVE
             .pFrom = SourceFile.TrimEnd(Chr(0)) & Chr(0) & Chr(0)
             .pTo = DestPath & Chr(0) & Chr(0)
             .fFlags = Flags
