@@ -197,7 +197,7 @@ Public Class Form1
 
 
     Public Sub LoadRegistry()
-        If (Is64BitOperatingSystem) Then
+        If (Environment.Is64BitOperatingSystem) Then
             If (Not My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Wow6432Node\Rockstar Games\Grand Theft Auto V", "InstallFolder", Nothing) Is Nothing) Then
                 ' The check above re-reads the registry, but the value assigned here is the one
                 ' cached when the form was created.
@@ -614,8 +614,6 @@ Public Class Form1
         End If
 
     End Sub
-
-    Public Shared ReadOnly Property Is64BitOperatingSystem As Boolean
 
     ''' <summary>
     ''' Formats a byte count with 1024-based units and two decimals. For example, 1536 gives "1.50

@@ -1,9 +1,12 @@
 Public Class StartTests
     Inherits ProgramTest
 
+    ' The program reads the 32-bit registry view's key on a 64-bit system.
+    Private ReadOnly InstallKey As String = If(Environment.Is64BitOperatingSystem, "SOFTWARE\Wow6432Node\Rockstar Games\Grand Theft Auto V", "SOFTWARE\Rockstar Games\Grand Theft Auto V")
+
     <Fact>
     Public Sub FirstStartConfirmsTheFolderFromTheRegistry()
-        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Rockstar Games\Grand Theft Auto V", "InstallFolder", WindowsForm(Game))
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\" & InstallKey, "InstallFolder", WindowsForm(Game))
         File.SetAttributes(Path.Combine(Game, "a.asi"), FileAttributes.ReadOnly)
         Using app As New App("OK", "Yes")
             Assert.Contains("Is this your GTA 5 Installation directory?" & vbNewLine & WindowsForm(Game), app.Messages)
@@ -19,7 +22,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub FirstStartRefusesAFolderWithoutTheGame()
-        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Rockstar Games\Grand Theft Auto V", "InstallFolder", WindowsForm(Game))
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\" & InstallKey, "InstallFolder", WindowsForm(Game))
         Using app As New App("OK", "No", Root, "OK", "Cancel")
             App.WaitFor(Function() app.Ended)
             Assert.Null(app.Failure)
@@ -31,7 +34,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub FirstStartWithoutTheRegistryValueEndsWhenNoFolderIsPicked()
-        Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Rockstar Games\Grand Theft Auto V").DeleteValue("InstallFolder", False)
+        Microsoft.Win32.Registry.LocalMachine.CreateSubKey(InstallKey).DeleteValue("InstallFolder", False)
         Using app As New App("OK", "Cancel")
             App.WaitFor(Function() app.Ended)
             Assert.Null(app.Failure)
