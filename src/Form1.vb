@@ -951,10 +951,10 @@ Resl2:
             ' The whole branch shares one Try, so the first error ends the listing and the rows
             ' added so far are kept.
             Try
-                For Each FruitBasket As String In My.Computer.FileSystem.GetDirectories(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
+                For Each dir As String In My.Computer.FileSystem.GetDirectories(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
 
                     '## Create directory info 
-                    Dim t As String = FruitBasket
+                    Dim t As String = dir
                     Dim tt As String() = t.Split("\")
                     ' GetDirectories returns paths without a trailing separator, so the last
                     ' element is the folder name.
@@ -962,14 +962,14 @@ Resl2:
 
                     Dim fSize As Long '## Increment for each file we grab
                     '## Loop our collection of files and total up the filesize property
-                    For Each foobar As String In My.Computer.FileSystem.GetFiles(FruitBasket)
-                        Dim fInfo As New System.IO.FileInfo(foobar)
+                    For Each sizeFile As String In My.Computer.FileSystem.GetFiles(dir)
+                        Dim fInfo As New System.IO.FileInfo(sizeFile)
                         fSize += fInfo.Length
                     Next
 
                     ' The recursive size is computed on the UI thread, so a large folder delays
                     ' the window. An unreadable subfolder ends the listing.
-                    Dim orig As Long = DirSize(New IO.DirectoryInfo(FruitBasket))
+                    Dim orig As Long = DirSize(New IO.DirectoryInfo(dir))
 
                     ' An upper bound of 3 gives four elements. row(3) stays Nothing.
                     Dim row(3) As String
@@ -977,7 +977,7 @@ Resl2:
                     ' The trailing backslash on folder paths matters elsewhere. The Whitelist
                     ' passes compare against names that end in "\", and the Length - 2 split index
                     ' used for folder names depends on it.
-                    row(1) = FruitBasket + "\"
+                    row(1) = dir + "\"
                     row(2) = SetBytes(orig)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -996,14 +996,14 @@ Resl2:
                 Next
 
                 ' Files are added after folders, so folders always appear first in the list.
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1017,26 +1017,26 @@ Resl2:
         ElseIf ComboBox1.SelectedItem = "Only Folders" Then
             Try
 
-                For Each FruitBasket As String In My.Computer.FileSystem.GetDirectories(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
+                For Each dir As String In My.Computer.FileSystem.GetDirectories(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
 
                     '## Create directory info 
-                    Dim t As String = FruitBasket
+                    Dim t As String = dir
                     Dim tt As String() = t.Split("\")
                     Dim ttt As String = tt(tt.Length - 1)
 
                     Dim fSize As Long '## Increment for each file we grab
                     '## Loop our collection of files and total up the filesize property
-                    For Each foobar As String In My.Computer.FileSystem.GetFiles(FruitBasket)
+                    For Each sizeFile As String In My.Computer.FileSystem.GetFiles(dir)
 
-                        Dim fInfo As New System.IO.FileInfo(foobar)
+                        Dim fInfo As New System.IO.FileInfo(sizeFile)
                         fSize += fInfo.Length
                     Next
 
-                    Dim orig As Long = DirSize(New IO.DirectoryInfo(FruitBasket))
+                    Dim orig As Long = DirSize(New IO.DirectoryInfo(dir))
 
                     Dim row(3) As String
                     row(0) = ttt
-                    row(1) = FruitBasket + "\"
+                    row(1) = dir + "\"
                     row(2) = SetBytes(orig)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1056,14 +1056,14 @@ Resl2:
 
         ElseIf ComboBox1.SelectedItem = "Only Files" Then
             Try
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1077,14 +1077,14 @@ Resl2:
         ElseIf ComboBox1.SelectedItem = ".asi" Then
             Try
 
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.asi")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.asi")
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1097,14 +1097,14 @@ Resl2:
 
         ElseIf ComboBox1.SelectedItem = ".dll" Then
             Try
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.dll")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.dll")
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1117,14 +1117,14 @@ Resl2:
 
         ElseIf ComboBox1.SelectedItem = ".xml" Then
             Try
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.xml")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.xml")
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1137,14 +1137,14 @@ Resl2:
 
         ElseIf ComboBox1.SelectedItem = ".ini" Then
             Try
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.ini")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.ini")
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1157,14 +1157,14 @@ Resl2:
 
         ElseIf ComboBox1.SelectedItem = ".log" Then
             Try
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.log")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.log")
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1177,14 +1177,14 @@ Resl2:
 
         ElseIf ComboBox1.SelectedItem = ".txt" Then
             Try
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.txt")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.txt")
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
@@ -1197,14 +1197,14 @@ Resl2:
 
         ElseIf ComboBox1.SelectedItem = ".exe" Then
             Try
-                For Each foo As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.exe")
+                For Each foundFile As String In My.Computer.FileSystem.GetFiles(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.exe")
 
-                    Dim FileName = IO.Path.GetFileName(foo)
-                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foo)
+                    Dim FileName = IO.Path.GetFileName(foundFile)
+                    Dim info As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(foundFile)
 
                     Dim row(3) As String
                     row(0) = FileName
-                    row(1) = foo
+                    row(1) = foundFile
                     row(2) = SetBytes(info.Length)
 
                     Dim listItem As ListViewItem = New ListViewItem(row)
