@@ -19,7 +19,7 @@ Public Class Form1
     ''' <summary>
     ''' This is a single double-quote character, used to wrap names in status and menu texts.
     ''' </summary>
-    Private gg As String = Chr(34)
+    Private quote As String = Chr(34)
 
     ''' <summary>
     ''' The field order must match the native structure, because it is passed ByRef to
@@ -791,7 +791,7 @@ Resl1:
                     Case Windows.Forms.DialogResult.No
 Resl2:
                         FolderBrowserDialog1.SelectedPath = TextBox1.Text
-                        FolderBrowserDialog1.Description = "Current Path: " & Chr(34) & TextBox1.Text & Chr(34) & vbNewLine & vbNewLine & "select your alternative path:"
+                        FolderBrowserDialog1.Description = "Current Path: " & quote & TextBox1.Text & quote & vbNewLine & vbNewLine & "select your alternative path:"
                         If FolderBrowserDialog1.ShowDialog = DialogResult.OK Then
                             'If folder contains the GTA5.exe then it's GTA V folder...
                             If My.Computer.FileSystem.FileExists(FolderBrowserDialog1.SelectedPath + "\GTA5.exe") Or My.Computer.FileSystem.FileExists(FolderBrowserDialog1.SelectedPath + "\update\update.rpf") Then
@@ -903,7 +903,7 @@ Resl2:
                             ListView1.Items.Remove(item)
                         ElseIf item.SubItems(0).BackColor = Color.Orange Then
                             Dim result1 As DialogResult = Nothing
-                            result1 = MessageBox.Show("Are you really sure you want to delete the " & Chr(34) & "mods" & Chr(34) & " folder as well?", "Delete " & Chr(34) & "mods" & Chr(34) & " folder?", MessageBoxButtons.YesNo)
+                            result1 = MessageBox.Show("Are you really sure you want to delete the " & quote & "mods" & quote & " folder as well?", "Delete " & quote & "mods" & quote & " folder?", MessageBoxButtons.YesNo)
                             If result1 = Windows.Forms.DialogResult.Yes Then
                                 ' Only an Orange row named exactly "mods" is deleted, and only
                                 ' after a second confirmation.
@@ -1247,18 +1247,18 @@ Resl2:
 
             ' Orange rows match neither branch, so they keep the labels from the previous opening.
             If ListView1.SelectedItems(0).BackColor = Color.GreenYellow Then
-                Me.MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & gg & strupper & gg & " to whitelist"
-                Me.ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & gg & strupper & gg & " in explorer"
-                Me.ShowFilePropertiesToolStripMenuItem.Text = "Show Windows Folder Properties for " & gg & strupper & gg
-                Me.DeleteToolStripMenuItem.Text = "Delete the folder " & gg & strupper & gg
+                Me.MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & quote & strupper & quote & " to whitelist"
+                Me.ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & quote & strupper & quote & " in explorer"
+                Me.ShowFilePropertiesToolStripMenuItem.Text = "Show Windows Folder Properties for " & quote & strupper & quote
+                Me.DeleteToolStripMenuItem.Text = "Delete the folder " & quote & strupper & quote
                 Me.CheckMD5HashToolStripMenuItem.Visible = False
                 Me.ToolStripSeparator8.Visible = False
 
             ElseIf ListView1.SelectedItems(0).BackColor = Color.LightSkyBlue Then
-                Me.MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & gg & FileName & gg & " to whitelist"
-                Me.ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & gg & FileName & gg & " in explorer"
-                Me.ShowFilePropertiesToolStripMenuItem.Text = "Show Windows File Properties for " & gg & FileName & gg
-                Me.DeleteToolStripMenuItem.Text = "Delete " & gg & FileName & gg
+                Me.MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & quote & FileName & quote & " to whitelist"
+                Me.ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & quote & FileName & quote & " in explorer"
+                Me.ShowFilePropertiesToolStripMenuItem.Text = "Show Windows File Properties for " & quote & FileName & quote
+                Me.DeleteToolStripMenuItem.Text = "Delete " & quote & FileName & quote
                 Me.CheckMD5HashToolStripMenuItem.Visible = True
                 Me.ToolStripSeparator8.Visible = True
 
@@ -1315,18 +1315,18 @@ Resl2:
                 Dim c2 As String = IO.Directory.GetParent(TextBox1.Text).FullName
 
                 If x.BackColor = Color.GreenYellow Then
-                    ToolStripStatusLabel1.Text = "Status: Moving folder " & gg & ttt & gg & "..."
+                    ToolStripStatusLabel1.Text = "Status: Moving folder " & quote & ttt & quote & "..."
                     Me.Button2.Enabled = False
                     MoveFileShell(c3, c1, False)
 
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 ElseIf x.SubItems(0).BackColor = Color.Orange Then
-                    ToolStripStatusLabel1.Text = "Status: Moving folder " & gg & ttt & gg & "..."
+                    ToolStripStatusLabel1.Text = "Status: Moving folder " & quote & ttt & quote & "..."
                     Me.Button2.Enabled = False
                     MoveFileShell(c3, c1, False)
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 ElseIf x.BackColor = Color.LightSkyBlue Then
-                    ToolStripStatusLabel1.Text = "Status: Moving " & gg & FileNameE & gg & "..."
+                    ToolStripStatusLabel1.Text = "Status: Moving " & quote & FileNameE & quote & "..."
                     MoveFileShell(c3, c1, False)
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 End If
@@ -1367,7 +1367,7 @@ Resl2:
 
                     If x.BackColor = Color.GreenYellow Then
 
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & ttt & gg & "..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & ttt & quote & "..."
                         Me.Button2.Enabled = False
                         ' The destination is the whitelist folder plus the entry name. For
                         ' example, "D:\Game\mods\" moves to "D:\GTA V Mod Remove
@@ -1377,13 +1377,13 @@ Resl2:
                         ToolStripStatusLabel1.Text = "Status: Ready"
 
                     ElseIf x.SubItems(0).BackColor = Color.Orange Then
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & ttt & gg & "..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & ttt & quote & "..."
                         Me.Button2.Enabled = False
                         MoveFileShell(c3, TextBox2.Text & ttt, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
 
                     ElseIf x.BackColor = Color.LightSkyBlue Then
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & FileNameE & gg & "..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & FileNameE & quote & "..."
                         MoveFileShell(c3, TextBox2.Text & FileNameE, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
 
@@ -1449,7 +1449,7 @@ Resl2:
 
 Resl:
         FolderBrowserDialog1.SelectedPath = TextBox1.Text
-        FolderBrowserDialog1.Description = "Current Path: " & Chr(34) & TextBox1.Text & Chr(34) & vbNewLine & vbNewLine & "Select the new GTA V Path..."
+        FolderBrowserDialog1.Description = "Current Path: " & quote & TextBox1.Text & quote & vbNewLine & vbNewLine & "Select the new GTA V Path..."
         If FolderBrowserDialog1.ShowDialog = DialogResult.OK Then
             'If folder contains the GTA5.exe then it's GTA V folder...
             If My.Computer.FileSystem.FileExists(FolderBrowserDialog1.SelectedPath + "\GTA5.exe") Or My.Computer.FileSystem.FileExists(FolderBrowserDialog1.SelectedPath + "\update\update.rpf") Then
@@ -1486,30 +1486,30 @@ Resl:
 
             If ListView1.SelectedItems(0).BackColor = Color.GreenYellow Then
                 Dim result As DialogResult = Nothing
-                result = MessageBox.Show("Are you sure to delete the" & gg & x & gg & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & gg & x & gg & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+                result = MessageBox.Show("Are you sure to delete the" & quote & x & quote & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & quote & x & quote & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.Yes Then
                     ToolStripProgressBar1.Visible = True
                     ToolStripProgressBar1.Value = 50
 
-                    ToolStripStatusLabel1.Text = "Status: Deleting folder (" + gg + FileName + gg + ")..."
+                    ToolStripStatusLabel1.Text = "Status: Deleting folder (" + quote + FileName + quote + ")..."
                     My.Computer.FileSystem.DeleteDirectory(x, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     RefreshListToolStripMenuItem.PerformClick()
                     ToolStripProgressBar1.Value = 100
-                    ToolStripStatusLabel1.Text = "Status: Folder " + gg + FileName + gg + " successful deleted!"
+                    ToolStripStatusLabel1.Text = "Status: Folder " + quote + FileName + quote + " successful deleted!"
 
                 ElseIf result = Windows.Forms.DialogResult.No Then
                 End If
             ElseIf ListView1.SelectedItems(0).BackColor = Color.LightSkyBlue Then
                 Dim result As DialogResult = Nothing
-                result = MessageBox.Show("Are you sure to delete the" & gg & FileName & gg & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & gg & FileName & gg & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+                result = MessageBox.Show("Are you sure to delete the" & quote & FileName & quote & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & quote & FileName & quote & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                 If result = Windows.Forms.DialogResult.Yes Then
                     ToolStripProgressBar1.Visible = True
                     ToolStripProgressBar1.Value = 50
-                    ToolStripStatusLabel1.Text = "Status: Deleting file (" + gg + FileName + gg + ")..."
+                    ToolStripStatusLabel1.Text = "Status: Deleting file (" + quote + FileName + quote + ")..."
                     My.Computer.FileSystem.DeleteFile(x)
                     RefreshListToolStripMenuItem.PerformClick()
                     ToolStripProgressBar1.Value = 100
-                    ToolStripStatusLabel1.Text = "Status: File " + gg + FileName + gg + " successful deleted!"
+                    ToolStripStatusLabel1.Text = "Status: File " + quote + FileName + quote + " successful deleted!"
                 ElseIf result = Windows.Forms.DialogResult.No Then
                 End If
             End If
@@ -1558,14 +1558,14 @@ Resl:
                 For Each x As ListViewItem In ListView1.SelectedItems 'counts 0,1,2
 
                     If x.SubItems(0).BackColor = Color.GreenYellow Then
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & cc1 & gg & "..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & cc1 & quote & "..."
                         Me.Button2.Enabled = False
                         MoveFileShell(c3, cc1, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
 
                     ElseIf x.SubItems(0).BackColor = Color.LightSkyBlue Then
 
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & FileNameE & gg & "..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & FileNameE & quote & "..."
                         MoveFileShell(c3, cc1 & FileNameE, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
@@ -1604,12 +1604,12 @@ Resl:
                 For Each x As ListViewItem In ListView1.SelectedItems 'counts 0,1,2
 
                     If x.SubItems(0).BackColor = Color.GreenYellow Then
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & strupper & gg & "..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & strupper & quote & "..."
                         Me.Button2.Enabled = False
                         MoveFileShell(t, TextBox2.Text & strupper, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     ElseIf x.SubItems(0).BackColor = Color.LightSkyBlue Then
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & FileName & gg & "..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & FileName & quote & "..."
                         MoveFileShell(t, TextBox2.Text & FileName, False)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
@@ -1720,7 +1720,7 @@ Resl:
         '#  [drive:][path][filename]   Specifies a directory, file, or group of files for attributes to be displayed or changed.
         '#  /s   Processes files in all directories in the specified path, including all its subdirectories.
         '#  /d   Processes Directories as well.
-        cmdsi.Arguments = "+r " + Chr(34) + ToolStripTextBox1.Text + "\*" + Chr(34) + " /s /d"
+        cmdsi.Arguments = "+r " + quote + ToolStripTextBox1.Text + "\*" + quote + " /s /d"
         'Set the ProcessStartInfo properties
         cmdsi.RedirectStandardInput = True
         cmdsi.RedirectStandardOutput = True
@@ -1751,7 +1751,7 @@ Resl:
         'The attrib tool is started directly with its arguments
         Dim cmdsi As New ProcessStartInfo()
         cmdsi.FileName = "attrib"
-        cmdsi.Arguments = "-r " + Chr(34) + ToolStripTextBox1.Text + "\*" + Chr(34) + " /s /d"
+        cmdsi.Arguments = "-r " + quote + ToolStripTextBox1.Text + "\*" + quote + " /s /d"
         'Set the ProcessStartInfo properties
         cmdsi.RedirectStandardInput = True
         cmdsi.RedirectStandardOutput = True
@@ -1806,7 +1806,7 @@ Resl:
     End Sub
 
     Private Sub DiscordSupportServerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DiscordSupportServerToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("https://discord.gg/example")
+        System.Diagnostics.Process.Start("https://discord.quote/example")
         Exit Sub
     End Sub
 

@@ -10,7 +10,7 @@ Public Class Form2
     ''' <summary>
     ''' This is a double quote, used to wrap names in status and menu texts.
     ''' </summary>
-    Dim gg As String = Chr(34)
+    Dim quote As String = Chr(34)
 
     'Folder and file moving
     Const SW_SHOW = 5
@@ -66,7 +66,7 @@ Public Class Form2
 
         If Overwrite = True Then Flags = Flags Or FOF_RENAMEONCOLLISION
         ' An embedded double null means SourceFile already holds several sources.
-        If SourceFile.Contains(Chr(0) & Chr(0)) Then Flags = Flags Or FOF_MULTIDESTFILES
+        If SourceFile.Contains(vbNullChar & vbNullChar) Then Flags = Flags Or FOF_MULTIDESTFILES
         ' With a wildcard in the source, the operation is limited to matching files.
         If SourceFile.Contains("*") Then Flags = Flags Or FOF_FILESONLY
 
@@ -75,8 +75,8 @@ Public Class Form2
             ' SHFileOperation reads pFrom as a list ended by two null characters. Trailing nulls
             ' are trimmed first, so the list always ends with exactly two, whatever the caller
             ' passed.
-            .pFrom = SourceFile.TrimEnd(Chr(0)) & Chr(0) & Chr(0)
-            .pTo = DestPath & Chr(0) & Chr(0)
+            .pFrom = SourceFile.TrimEnd(vbNullChar) & vbNullChar & vbNullChar
+            .pTo = DestPath & vbNullChar & vbNullChar
             .fFlags = Flags
         End With
 
@@ -94,13 +94,13 @@ Public Class Form2
         Dim Flags As Short
 
         If Overwrite = True Then Flags = Flags Or FOF_RENAMEONCOLLISION
-        If SourceFile.Contains(Chr(0) & Chr(0)) Then Flags = Flags Or FOF_MULTIDESTFILES
+        If SourceFile.Contains(vbNullChar & vbNullChar) Then Flags = Flags Or FOF_MULTIDESTFILES
         If SourceFile.Contains("*") Then Flags = Flags Or FOF_FILESONLY
 
         With x
             .wFunc = FO_MOVE
-            .pFrom = SourceFile.TrimEnd(Chr(0)) & Chr(0) & Chr(0)
-            .pTo = DestPath & Chr(0) & Chr(0)
+            .pFrom = SourceFile.TrimEnd(vbNullChar) & vbNullChar & vbNullChar
+            .pTo = DestPath & vbNullChar & vbNullChar
             .fFlags = Flags
         End With
 
@@ -362,7 +362,7 @@ Public Class Form2
                     Dim parentdir = System.IO.Directory.GetParent(Form1.TextBox1.Text).FullName
                     If lvi.BackColor = Color.GreenYellow Then
                         'Folder
-                        ToolStripStatusLabel1.Text = "Status: Moving folder " & gg & SubString2 & gg & " to GTA V folder..."
+                        ToolStripStatusLabel1.Text = "Status: Moving folder " & quote & SubString2 & quote & " to GTA V folder..."
                         CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
                         Button5.Enabled = False
                         Button4.Enabled = False
@@ -370,7 +370,7 @@ Public Class Form2
 
                     ElseIf lvi.BackColor = Color.LightSkyBlue Then
                         'File
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & SubString & gg & " to GTA V folder..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & SubString & quote & " to GTA V folder..."
                         CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
@@ -392,7 +392,7 @@ Public Class Form2
                     Dim parentdir = System.IO.Directory.GetParent(Form1.TextBox1.Text).FullName
                     If lvi.BackColor = Color.GreenYellow Then
                         'Folder
-                        ToolStripStatusLabel1.Text = "Status: Moving folder " & gg & SubString2 & gg & " to GTA V folder..."
+                        ToolStripStatusLabel1.Text = "Status: Moving folder " & quote & SubString2 & quote & " to GTA V folder..."
                         CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
                         Button5.Enabled = False
                         Button4.Enabled = False
@@ -400,7 +400,7 @@ Public Class Form2
 
                     ElseIf lvi.BackColor = Color.LightSkyBlue Then
                         'File
-                        ToolStripStatusLabel1.Text = "Status: Moving " & gg & SubString & gg & " to GTA V folder..."
+                        ToolStripStatusLabel1.Text = "Status: Moving " & quote & SubString & quote & " to GTA V folder..."
                         CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
@@ -445,12 +445,12 @@ Public Class Form2
 
                 ToolStripProgressBar1.Visible = True
                 ToolStripProgressBar1.Value = 50
-                ToolStripStatusLabel1.Text = "Status: Deleting folder (" & gg & SubString2 & gg & ")..."
+                ToolStripStatusLabel1.Text = "Status: Deleting folder (" & quote & SubString2 & quote & ")..."
                 My.Computer.FileSystem.DeleteDirectory(path, FileIO.DeleteDirectoryOption.DeleteAllContents)
             ElseIf Me.ListView2.SelectedItems(0).BackColor = Color.LightSkyBlue Then
                 ToolStripProgressBar1.Visible = True
                 ToolStripProgressBar1.Value = 50
-                ToolStripStatusLabel1.Text = "Status: Deleting file (" & gg & SubString & gg & ")..."
+                ToolStripStatusLabel1.Text = "Status: Deleting file (" & quote & SubString & quote & ")..."
                 My.Computer.FileSystem.DeleteFile(path)
             End If
             ' For a folder path FileExists returns False, so a deleted folder also removes its
@@ -484,15 +484,15 @@ Public Class Form2
             strArr = path.Split("\")
             Dim SubString2 = strArr(strArr.Length - 2) 'detect folder name from full folder path
             If Me.ListView2.SelectedItems(0).BackColor = Color.GreenYellow Then
-                MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & gg & SubString2 & gg & " to GTA V"
-                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & gg & SubString2 & gg & " in explorer"
-                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows Folder Properties for " & gg & SubString2 & gg
-                DeleteToolStripMenuItem.Text = "Delete the folder " & gg & SubString2 & gg
+                MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & quote & SubString2 & quote & " to GTA V"
+                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & quote & SubString2 & quote & " in explorer"
+                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows Folder Properties for " & quote & SubString2 & quote
+                DeleteToolStripMenuItem.Text = "Delete the folder " & quote & SubString2 & quote
             ElseIf Me.ListView2.SelectedItems(0).BackColor = Color.LightSkyBlue Then
-                MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & gg & SubString & gg & " to GTA V"
-                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & gg & SubString & gg & " in explorer"
-                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows File Properties for " & gg & SubString & gg
-                DeleteToolStripMenuItem.Text = "Delete " & gg & SubString & gg
+                MovefileFolderToWhitelistToolStripMenuItem.Text = "Move " & quote & SubString & quote & " to GTA V"
+                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & quote & SubString & quote & " in explorer"
+                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows File Properties for " & quote & SubString & quote
+                DeleteToolStripMenuItem.Text = "Delete " & quote & SubString & quote
             End If
         End If
 
@@ -531,14 +531,14 @@ Public Class Form2
                 ' the move succeeded.
                 If Me.ListView2.SelectedItems(0).BackColor = Color.GreenYellow Then
                     'Folder
-                    ToolStripStatusLabel1.Text = "Status: Copying Folder " & gg & SubString2 & gg & " to GTA V folder..."
+                    ToolStripStatusLabel1.Text = "Status: Copying Folder " & quote & SubString2 & quote & " to GTA V folder..."
                     CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
                     Button5.Enabled = False
                     Button4.Enabled = False
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 ElseIf Me.ListView2.SelectedItems(0).BackColor = Color.LightSkyBlue Then
                     'File
-                    ToolStripStatusLabel1.Text = "Status: Copying " & gg & SubString & gg & " to GTA V folder..."
+                    ToolStripStatusLabel1.Text = "Status: Copying " & quote & SubString & quote & " to GTA V folder..."
                     CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 End If
@@ -591,7 +591,7 @@ Public Class Form2
             If Me.ListView2.SelectedItems(0).BackColor = Color.GreenYellow Then
                 ' The folder prompt shows the full path, while the file prompt shows only the
                 ' name.
-                Dim result As DialogResult = MessageBox.Show("Are you sure to delete the" & gg & path & gg & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & gg & path & gg & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk)
+                Dim result As DialogResult = MessageBox.Show("Are you sure to delete the" & quote & path & quote & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & quote & path & quote & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk)
                 Select Case result
 
                     Case DialogResult.No
@@ -599,24 +599,24 @@ Public Class Form2
                     Case DialogResult.Yes
                         ToolStripProgressBar1.Visible = True
                         ToolStripProgressBar1.Value = 50
-                        ToolStripStatusLabel1.Text = "Status: Deleting folder (" & gg & SubString & gg & ")..."
+                        ToolStripStatusLabel1.Text = "Status: Deleting folder (" & quote & SubString & quote & ")..."
                         My.Computer.FileSystem.DeleteDirectory(path, FileIO.DeleteDirectoryOption.DeleteAllContents)
                         RefreshListToolStripMenuItem.PerformClick()
                         ToolStripProgressBar1.Value = 100
-                        ToolStripStatusLabel1.Text = "Status: Folder " & gg & SubString & gg & " successful deleted!"
+                        ToolStripStatusLabel1.Text = "Status: Folder " & quote & SubString & quote & " successful deleted!"
                     Case Else
                 End Select
             ElseIf Me.ListView2.SelectedItems(0).BackColor = Color.LightSkyBlue Then
-                Dim result2 As DialogResult = MessageBox.Show("Are you sure to delete the" & gg & SubString & gg & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & gg & SubString & gg & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk)
+                Dim result2 As DialogResult = MessageBox.Show("Are you sure to delete the" & quote & SubString & quote & "?" & vbNewLine & "(Will be irrevocably deleted!)", "Delete " & quote & SubString & quote & "?", MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk)
                 Select Case result2
                     Case DialogResult.Yes
                         ToolStripProgressBar1.Visible = True
                         ToolStripProgressBar1.Value = 50
-                        ToolStripStatusLabel1.Text = "Status: Deleting file (" & gg & SubString & gg & ")..."
+                        ToolStripStatusLabel1.Text = "Status: Deleting file (" & quote & SubString & quote & ")..."
                         My.Computer.FileSystem.DeleteFile(path)
                         RefreshListToolStripMenuItem.PerformClick()
                         ToolStripProgressBar1.Value = 100
-                        ToolStripStatusLabel1.Text = "Status: File " & gg & SubString & gg & " successful deleted!"
+                        ToolStripStatusLabel1.Text = "Status: File " & quote & SubString & quote & " successful deleted!"
                     Case DialogResult.No
                 End Select
             End If

@@ -6,9 +6,9 @@ Imports System.Security.Cryptography
 Public Class Form3
 
     ''' <summary>
-    ''' Chr(34) is the double quote that wraps names in menu text.
+    ''' quote is the double quote that wraps names in menu text.
     ''' </summary>
-    Dim gg As String = Chr(34)
+    Dim quote As String = Chr(34)
 
     ''' <summary>
     ''' CharSet.Ansi marshals the strings as ANSI for the call.
@@ -211,7 +211,7 @@ Public Class Form3
 
     Private Sub CheckMD5HashToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CheckMD5HashToolStripMenuItem.Click
         Try
-            ToolStripStatusLabel1.Text = "Status: Checking MD5 hash for " & Chr(34) & ListView1.SelectedItems(0).SubItems(0).Text & Chr(34) & "..."
+            ToolStripStatusLabel1.Text = "Status: Checking MD5 hash for " & quote & ListView1.SelectedItems(0).SubItems(0).Text & quote & "..."
             ListView1.SelectedItems(0).SubItems(3).Text = "Checking..."
             ' wait(0) runs one 10 ms pass with DoEvents so "Checking..." paints before the
             ' blocking hash call.
@@ -304,13 +304,13 @@ Public Class Form3
             ' Folder rows get the go-inside item and hide the hash item. File rows get the
             ' reverse.
             If ListView1.SelectedItems(0).BackColor = Color.GreenYellow Then
-                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & gg & foldername & gg & " in explorer"
-                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows Folder Properties for " & gg & foldername & gg
+                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & quote & foldername & quote & " in explorer"
+                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows Folder Properties for " & quote & foldername & quote
                 CheckMD5HashToolStripMenuItem.Visible = False
                 GoInsideFolderToolStripMenuItem.Visible = True
             ElseIf ListView1.SelectedItems(0).BackColor = Color.LightSkyBlue Then
-                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & gg & fileName & gg & " in explorer"
-                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows File Properties for " & gg & fileName & gg
+                ShowThisFileFolderInExplorerToolStripMenuItem.Text = "Show " & quote & fileName & quote & " in explorer"
+                ShowFilePropertiesToolStripMenuItem.Text = "Show Windows File Properties for " & quote & fileName & quote
                 CheckMD5HashToolStripMenuItem.Visible = True
                 GoInsideFolderToolStripMenuItem.Visible = False
             End If
@@ -399,7 +399,7 @@ Public Class Form3
                 If item.BackColor = Color.LightSkyBlue Then
                     ' Hashing runs on the UI thread, so the form is unresponsive between the brief
                     ' DoEvents passes.
-                    ToolStripStatusLabel1.Text = "Status: Checking MD5 hash for " & Chr(34) & item.Text & Chr(34) & " " & "(! Tool freezes while checking !)"
+                    ToolStripStatusLabel1.Text = "Status: Checking MD5 hash for " & quote & item.Text & quote & " " & "(! Tool freezes while checking !)"
                     item.SubItems(3).Text = "Checking..."
                     Me.wait(0)
                     Try
