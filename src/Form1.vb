@@ -826,7 +826,6 @@ Resl2:
         Else
 
             Dim t As String = TextBox1.Text
-            Dim FileNameE = IO.Path.GetFileName(t)
             Dim tt As String() = t.Split("\")
             ' With an empty TextBox1 the split has one element, so index -1 throws. That exception
             ' is not caught in Load.
@@ -954,18 +953,10 @@ Resl2:
                 For Each dir As String In My.Computer.FileSystem.GetDirectories(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
 
                     '## Create directory info 
-                    Dim t As String = dir
-                    Dim tt As String() = t.Split("\")
+                    Dim tt As String() = dir.Split("\")
                     ' GetDirectories returns paths without a trailing separator, so the last
                     ' element is the folder name.
                     Dim ttt As String = tt(tt.Length - 1)
-
-                    Dim fSize As Long '## Increment for each file we grab
-                    '## Loop our collection of files and total up the filesize property
-                    For Each sizeFile As String In My.Computer.FileSystem.GetFiles(dir)
-                        Dim fInfo As New System.IO.FileInfo(sizeFile)
-                        fSize += fInfo.Length
-                    Next
 
                     ' The recursive size is computed on the UI thread, so a large folder delays
                     ' the window. An unreadable subfolder ends the listing.
@@ -1020,17 +1011,8 @@ Resl2:
                 For Each dir As String In My.Computer.FileSystem.GetDirectories(TextBox1.Text, FileIO.SearchOption.SearchTopLevelOnly)
 
                     '## Create directory info 
-                    Dim t As String = dir
-                    Dim tt As String() = t.Split("\")
+                    Dim tt As String() = dir.Split("\")
                     Dim ttt As String = tt(tt.Length - 1)
-
-                    Dim fSize As Long '## Increment for each file we grab
-                    '## Loop our collection of files and total up the filesize property
-                    For Each sizeFile As String In My.Computer.FileSystem.GetFiles(dir)
-
-                        Dim fInfo As New System.IO.FileInfo(sizeFile)
-                        fSize += fInfo.Length
-                    Next
 
                     Dim orig As Long = DirSize(New IO.DirectoryInfo(dir))
 
@@ -1418,7 +1400,6 @@ Resl2:
         ' Orange rows match neither branch, so no dialog opens for them.
         If ListView1.SelectedItems.Count > 0 Then
             Dim t As String = ListView1.SelectedItems(0).SubItems(1).Text
-            Dim FileName = IO.Path.GetFileName(t)
 
             If ListView1.SelectedItems(0).BackColor = Color.GreenYellow Then
                 ShowProperties(t)

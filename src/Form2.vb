@@ -266,12 +266,6 @@ Public Class Form2
                         ' File rows have no trailing backslash, so the same index gives the parent
                         ' folder and GetFileName gives the file name.
                         Dim SubString = strArr(strArr.Length - 1) 'detect folder name from full folder path
-                        Dim Size As Long
-                        ' Add file sizes.
-                        For Each sizeFile As String In My.Computer.FileSystem.GetFiles(path)
-                            Dim fi As New FileInfo(sizeFile)
-                            Size += fi.Length
-                        Next
                         Dim dsize = DirSize(New DirectoryInfo(path))
                         Dim item2 As New ListViewItem(New String() {SubString, path & "\", SetBytes(dsize), Nothing})
                         ' The back color is the only marker of whether a row is a folder or a
@@ -306,12 +300,6 @@ Public Class Form2
                         strArr = path.Split("\")
                         Dim SubString = strArr(strArr.Length - 1) 'detect folder name from full folder path
 
-                        Dim Size As Long
-                        ' Add file sizes.
-                        For Each sizeFile As String In My.Computer.FileSystem.GetFiles(path)
-                            Dim fi As New FileInfo(sizeFile)
-                            Size += fi.Length
-                        Next
                         'Directory size
                         Dim dsize = DirSize(New DirectoryInfo(path))
                         Dim item2 As New ListViewItem(New String() {SubString, path & "\", SetBytes(dsize), Nothing})
@@ -575,7 +563,6 @@ Public Class Form2
     Private Sub ShowFilePropertiesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowFilePropertiesToolStripMenuItem.Click
         If Me.ListView2.SelectedItems.Count > 0 Then
             Dim path = Me.ListView2.SelectedItems(0).SubItems(1).Text
-            Dim SubString = System.IO.Path.GetFileName(path)
             If Me.ListView2.SelectedItems(0).BackColor = Color.GreenYellow Then
                 ShowProperties(path)
             ElseIf Me.ListView2.SelectedItems(0).BackColor = Color.LightSkyBlue Then

@@ -39,7 +39,6 @@ Public Class Form3
     Public Shared Sub ShowProperties(ByVal path As String)
         Dim file As New FileInfo(path.TrimEnd("\"c))
         Dim info As New SHELLEXECUTEINFO
-        info = New SHELLEXECUTEINFO
         ' The shell reads cbSize to know the structure layout, so it must be set before the call.
         info.cbSize = Marshal.SizeOf(info)
         info.lpVerb = "properties"
@@ -103,22 +102,16 @@ Public Class Form3
             ' Divisions are by 1024 at each step, e.g. 1536 bytes gives "1.50 KB" and 1048576
             ' gives "1.00 MB".
             SetBytes = Format(Bytes / 1024 / 1024 / 1024 / 1024 / 1024, "#0.00") & " PB"
-            SetBytes = SetBytes
         ElseIf Bytes >= MyTeraByte Then
             SetBytes = Format(Bytes / 1024 / 1024 / 1024 / 1024, "#0.00") & " TB"
-            SetBytes = SetBytes
         ElseIf Bytes >= MyGigaByte Then
             SetBytes = Format(Bytes / 1024 / 1024 / 1024, "#0.00") & " GB"
-            SetBytes = SetBytes
         ElseIf Bytes >= MyMegaByte Then
             SetBytes = Format(Bytes / 1024 / 1024, "#0.00") & " MB"
-            SetBytes = SetBytes
         ElseIf Bytes >= MyKiloByte Then
             SetBytes = Format(Bytes / 1024, "#0.00") & " KB"
-            SetBytes = SetBytes
         ElseIf Bytes < MyKiloByte Then
             SetBytes = Fix(Bytes) & " Bytes"
-            SetBytes = SetBytes
         Else
             SetBytes = 0
         End If
@@ -175,13 +168,6 @@ Public Class Form3
                 Dim split() As String = dir.Split(New Char() {"\"c})
                 Dim foldername As String = split(split.Length - 1)
 
-                Dim dirSizee As Long
-
-                For Each foundFile As String In My.Computer.FileSystem.GetFiles(dir)
-                    Dim fileinfo1 As FileInfo = New FileInfo(foundFile)
-                    dirSizee += fileinfo1.Length
-                Next
-
                 ' DirSize walks every subfolder recursively, so a large tree delays the listing.
                 Dim dirsize = (Form3.DirSize(New DirectoryInfo(dir)))
                 ' The trailing "\" on folder paths is relied on by the context menu's name split
@@ -233,7 +219,6 @@ Public Class Form3
     Private Sub ShowFilePropertiesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ShowFilePropertiesToolStripMenuItem.Click
         If ListView1.SelectedItems.Count > 0 Then
             Dim foundFile As String = ListView1.SelectedItems(0).SubItems(1).Text
-            Dim fileName As String = System.IO.Path.GetFileName(foundFile)
             ' Row colour is the only type tag: GreenYellow marks a folder and LightSkyBlue a file.
             ' Changing a colour where rows are added breaks every handler that dispatches on it.
             If ListView1.SelectedItems(0).BackColor = Color.GreenYellow Then
@@ -258,13 +243,6 @@ Public Class Form3
                 'get folder name
                 Dim split() As String = dir.Split(New Char() {"\"c})
                 Dim foldername As String = split(split.Length - 1)
-
-                Dim dirSizee As Long
-
-                For Each foundFile As String In My.Computer.FileSystem.GetFiles(dir)
-                    Dim fileinfo1 As FileInfo = New FileInfo(foundFile)
-                    dirSizee += fileinfo1.Length
-                Next
 
                 Dim dirsize = (Form3.DirSize(New DirectoryInfo(dir)))
                 Dim row1String() = New String() {foldername, dir & "\", SetBytes(dirsize), Nothing}
@@ -325,7 +303,6 @@ Public Class Form3
             Dim foundFile As String = ListView1.SelectedItems(0).SubItems(1).Text
 
 
-            Dim split() As String = ListView1.Items(0).SubItems(1).Text.Split(New Char() {"\"c})
             ' With the trailing backslash, GetParent returns the folder itself rather than its
             ' parent, e.g. "C:\Game\" gives "C:\Game".
             Dim backfolder As String = System.IO.Directory.GetParent(TextBox1.Text & "\").FullName
@@ -343,7 +320,7 @@ Public Class Form3
             ListView1.Items.Add(goback).BackColor = Color.Yellow
             ListView1.Items(0).SubItems.Add(backfolder)
 
-            If ListView1.Items(0).SubItems(1).Text.ToString.Equals(foundFile.TrimEnd("\"c)) AndAlso ListView1.Items(0).Text = goback Then
+            If ListView1.Items(0).SubItems(1).Text.Equals(foundFile.TrimEnd("\"c)) AndAlso ListView1.Items(0).Text = goback Then
                 ListView1.Items.Remove(ListView1.Items(0))
             End If
 
@@ -355,13 +332,6 @@ Public Class Form3
                     'get folder name
                     Dim split1() As String = dir.Split(New Char() {"\"c})
                     Dim foldername As String = split1(split1.Length - 1)
-
-                    Dim dirSizee As Long
-
-                    For Each foundFile1 As String In My.Computer.FileSystem.GetFiles(dir)
-                        Dim fileinfo1 As FileInfo = New FileInfo(foundFile1)
-                        dirSizee += fileinfo1.Length
-                    Next
 
                     Dim dirsize = (Form3.DirSize(New DirectoryInfo(dir)))
                     Dim row1String() = New String() {foldername, dir & "\", SetBytes(dirsize), Nothing}
@@ -421,7 +391,6 @@ Public Class Form3
             Dim foundFile As String = ListView1.SelectedItems(0).SubItems(1).Text
 
 
-            Dim split() As String = ListView1.Items(0).SubItems(1).Text.Split(New Char() {"\"c})
             Dim backfolder As String = System.IO.Directory.GetParent(TextBox1.Text & "\").FullName
             Dim goback As String = "<- go back"
 
@@ -435,7 +404,7 @@ Public Class Form3
             ListView1.Items.Add(goback).BackColor = Color.Yellow
             ListView1.Items(0).SubItems.Add(backfolder)
 
-            If ListView1.Items(0).SubItems(1).Text.ToString.Equals(foundFile.TrimEnd("\"c)) AndAlso ListView1.Items(0).Text = goback Then
+            If ListView1.Items(0).SubItems(1).Text.Equals(foundFile.TrimEnd("\"c)) AndAlso ListView1.Items(0).Text = goback Then
                 ListView1.Items.Remove(ListView1.Items(0))
             End If
 
@@ -445,13 +414,6 @@ Public Class Form3
                     'get folder name
                     Dim split1() As String = dir.Split(New Char() {"\"c})
                     Dim foldername As String = split1(split1.Length - 1)
-
-                    Dim dirSizee As Long
-
-                    For Each foundFile1 As String In My.Computer.FileSystem.GetFiles(dir)
-                        Dim fileinfo1 As FileInfo = New FileInfo(foundFile1)
-                        dirSizee += fileinfo1.Length
-                    Next
 
                     Dim dirsize = (Form3.DirSize(New DirectoryInfo(dir)))
                     Dim row1String() = New String() {foldername, dir & "\", SetBytes(dirsize), Nothing}
