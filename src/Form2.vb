@@ -71,7 +71,7 @@ Public Class Form2
         If SourceFile.Contains("*") Then Flags = Flags Or FOF_FILESONLY
 
         With x
-            .wFunc = FO_MOVE
+            .wFunc = FO_COPY
             ' SHFileOperation reads pFrom as a list ended by two null characters. Trailing nulls
             ' are trimmed first, so the list always ends with exactly two, whatever the caller
             ' passed.
@@ -80,8 +80,7 @@ Public Class Form2
             .fFlags = Flags
         End With
 
-        ' Zero means success, and any other value is an error code. The callers in this form
-        ' ignore the result.
+        ' Zero means success, and any other value is an error code.
         If SHFileOperation(x) = 0 Then
             Return True
         Else
@@ -351,7 +350,7 @@ Public Class Form2
                     If lvi.BackColor = Color.GreenYellow Then
                         'Folder
                         ToolStripStatusLabel1.Text = "Status: Moving folder " & quote & SubString2 & quote & " to GTA V folder..."
-                        CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
+                        MoveFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
                         Button5.Enabled = False
                         Button4.Enabled = False
                         ToolStripStatusLabel1.Text = "Status: Ready"
@@ -359,7 +358,7 @@ Public Class Form2
                     ElseIf lvi.BackColor = Color.LightSkyBlue Then
                         'File
                         ToolStripStatusLabel1.Text = "Status: Moving " & quote & SubString & quote & " to GTA V folder..."
-                        CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
+                        MoveFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
                 Next
@@ -381,7 +380,7 @@ Public Class Form2
                     If lvi.BackColor = Color.GreenYellow Then
                         'Folder
                         ToolStripStatusLabel1.Text = "Status: Moving folder " & quote & SubString2 & quote & " to GTA V folder..."
-                        CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
+                        MoveFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
                         Button5.Enabled = False
                         Button4.Enabled = False
                         ToolStripStatusLabel1.Text = "Status: Ready"
@@ -389,7 +388,7 @@ Public Class Form2
                     ElseIf lvi.BackColor = Color.LightSkyBlue Then
                         'File
                         ToolStripStatusLabel1.Text = "Status: Moving " & quote & SubString & quote & " to GTA V folder..."
-                        CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
+                        MoveFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
                         ToolStripStatusLabel1.Text = "Status: Ready"
                     End If
                 Next
@@ -520,14 +519,14 @@ Public Class Form2
                 If Me.ListView2.SelectedItems(0).BackColor = Color.GreenYellow Then
                     'Folder
                     ToolStripStatusLabel1.Text = "Status: Copying Folder " & quote & SubString2 & quote & " to GTA V folder..."
-                    CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
+                    MoveFileShell(path, Form1.TextBox1.Text & "\" & SubString2, True)
                     Button5.Enabled = False
                     Button4.Enabled = False
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 ElseIf Me.ListView2.SelectedItems(0).BackColor = Color.LightSkyBlue Then
                     'File
                     ToolStripStatusLabel1.Text = "Status: Copying " & quote & SubString & quote & " to GTA V folder..."
-                    CopyFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
+                    MoveFileShell(path, Form1.TextBox1.Text & "\" & SubString, True)
                     ToolStripStatusLabel1.Text = "Status: Ready"
                 End If
                 RefreshListToolStripMenuItem.PerformClick()
