@@ -99,17 +99,17 @@ Public Class Form3
         ' to or larger than.
 
         If Bytes >= MyPetaByte Then
-            ' Divisions are by 1024 at each step, e.g. 1536 bytes gives "1.50 KB" and 1048576
+            ' Each unit divides by its own size, e.g. 1536 bytes gives "1.50 KB" and 1048576
             ' gives "1.00 MB".
-            SetBytes = Format(Bytes / 1024 / 1024 / 1024 / 1024 / 1024, "#0.00") & " PB"
+            SetBytes = Format(Bytes / MyPetaByte, "#0.00") & " PB"
         ElseIf Bytes >= MyTeraByte Then
-            SetBytes = Format(Bytes / 1024 / 1024 / 1024 / 1024, "#0.00") & " TB"
+            SetBytes = Format(Bytes / MyTeraByte, "#0.00") & " TB"
         ElseIf Bytes >= MyGigaByte Then
-            SetBytes = Format(Bytes / 1024 / 1024 / 1024, "#0.00") & " GB"
+            SetBytes = Format(Bytes / MyGigaByte, "#0.00") & " GB"
         ElseIf Bytes >= MyMegaByte Then
-            SetBytes = Format(Bytes / 1024 / 1024, "#0.00") & " MB"
+            SetBytes = Format(Bytes / MyMegaByte, "#0.00") & " MB"
         ElseIf Bytes >= MyKiloByte Then
-            SetBytes = Format(Bytes / 1024, "#0.00") & " KB"
+            SetBytes = Format(Bytes / MyKiloByte, "#0.00") & " KB"
         ElseIf Bytes < MyKiloByte Then
             SetBytes = Fix(Bytes) & " Bytes"
         Else
