@@ -1,7 +1,6 @@
 Imports System.Runtime.InteropServices
 Imports System.ComponentModel
 Imports System.IO
-Imports GTA_V_Mod_Remove_Tool.Form1
 Imports System.Threading
 ''' <summary>
 ''' Main window. It lists the top-level entries of the game folder held in TextBox1, colour-codes
